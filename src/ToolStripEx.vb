@@ -7,6 +7,10 @@ Imports System.Windows.Forms
 Public Class ToolStripEx
     Inherits ToolStrip
 
+    Public Sub New()
+        MyBase.New()
+    End Sub
+
     Dim m_clickThrough As Boolean = False
     Public Property ClickThrough() As Boolean
         Get

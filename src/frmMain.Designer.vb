@@ -1,5 +1,18 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmMain
     Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です
     'Windows フォーム デザイナーを使用して変更できます。  
@@ -1089,4 +1102,81 @@ Partial Class frmMain
         Me.PerformLayout()
 
     End Sub
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveAs As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPageSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPrint As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPreview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTraceSave As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ｍnuＩｎｐｕｔ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInitialSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLandCondition As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRockCondition As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimuStart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSimuHalt As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTraceShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMonitor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnalysis As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInspectPointSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAnalySetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInspectAnaly1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInspectAnaly2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInspectAnaly3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuresultShow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTopicSearch As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuversionInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel3 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel4 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel5 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Pic7G As System.Windows.Forms.Panel
+    Friend WithEvents Pic7R As System.Windows.Forms.Panel
+    Friend WithEvents Pic6G As System.Windows.Forms.Panel
+    Friend WithEvents Pic6R As System.Windows.Forms.Panel
+    Friend WithEvents Pic5D As System.Windows.Forms.Panel
+    Friend WithEvents Pic5W As System.Windows.Forms.Panel
+    Friend WithEvents Pic4Y As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic4D As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic4W As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic3R As System.Windows.Forms.Panel
+    Friend WithEvents Pic3G As System.Windows.Forms.Panel
+    Friend WithEvents Pic2R As System.Windows.Forms.Panel
+    Friend WithEvents Pic2G As System.Windows.Forms.Panel
+    Friend WithEvents Pic1R As System.Windows.Forms.Panel
+    Friend WithEvents Pic1G As System.Windows.Forms.Panel
+    Friend WithEvents 登録編集 As System.Windows.Forms.Button
+    Friend WithEvents Combo1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Text1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Pic2 As System.Windows.Forms.PictureBox
+    Friend WithEvents Pic1 As System.Windows.Forms.PictureBox
+    Friend WithEvents Line1 As System.Windows.Forms.Panel
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolStrip1 As Evlatia.ToolStripEx
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 拡大ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 縮小ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 全体表示ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ヘルプToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
 End Class

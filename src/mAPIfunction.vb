@@ -137,6 +137,7 @@ Module mAPIfunction
 	
 	
 	Public Declare Function MessageBeep Lib "user32" (ByVal uType As Integer) As Integer
+	Public Declare Function MsgWaitForMultipleObjects Lib "user32" (ByVal nCount As Integer, ByVal pHandles As Integer, ByVal fWaitAll As Integer, ByVal dwMilliseconds As Integer, ByVal dwWakeMask As Integer) As Integer
 	
 	''' <summary>
 	''' X3 and Y3 are the width and height of the ellipse that rounds each corner.

@@ -3338,7 +3338,7 @@ Module mDraw
 
         fontname = "MS Pゴシック"
         hfont = CreateFont(fw, propo, outpre, clip, italicoptions, underoptions, strikeoptions, _
-                               charsetkind, outputkind, clipkind, qualitykind, pitchfamilykind, fontname)
+                               charsetkind, outputkind, clipkind, qualitykind, pitchfamilykind, 0, fontname)
 
         hOldFont = SelectObject(hMemoryDC, hfont)
 

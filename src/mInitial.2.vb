@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 Imports System.Text
 
-Module mInitial
+Partial Module mInitial
 
     '設定ファイル用のフォルダパス
     Public strMyDocumentsPath As String

@@ -4,7 +4,7 @@ Option Explicit On
 ''' <summary>
 ''' Nothing here assigns these fields, so each starts at 0, False or Nothing until set elsewhere.
 ''' </summary>
-Module mInitial
+Partial Module mInitial
 	'Initialisation module for common mouse variables etc.
 	'Global Object: Mirror Mouse symbol for MDI-forms
 	Public MouseSymbol As Mouse
@@ -32,15 +32,5 @@ Module mInitial
 	Public HWndLate As Integer
 	
 	
-	''' <summary>
-	''' The rectangle functions in mAPIfunction take this by reference, so these four 4-byte fields
-	''' must keep their order and type.
-	''' </summary>
-	Public Structure RectEx
-		Dim X1 As Single
-		Dim Y1 As Single
-		Dim X2 As Single
-		Dim Y2 As Single
-	End Structure
 	
 End Module

@@ -1527,8 +1527,8 @@ Module mSimulation
             (2 * V * V * System.Math.Cos(b) * System.Math.Cos(b)))
     End Function
     '
-    Private Function EllipseT(ByRef XX0, ByRef YY0, ByRef TH As Single, ByRef b, ByRef V,
-                             ByRef X1, ByRef Y1) As Single
+    Private Function EllipseT(ByRef XX0 As Single, ByRef YY0 As Single, ByRef TH As Single, ByRef b As Single, ByRef V As Single,
+                             ByRef X1 As Single, ByRef Y1 As Single) As Single
         Dim cVD, cGAMA, ok As Object
         Dim travelTime As Single
         ' This solves x² + cVD·x + cGAMA = 0 for where the drag-free parabola meets the
@@ -1552,7 +1552,7 @@ Module mSimulation
         EllipseT = travelTime
     End Function
     '
-    Function SLG2(ByRef X1, ByRef Y1, ByRef X2, ByRef Y2, ByRef XP, ByRef YP,
+    Function SLG2(ByRef X1 As Single, ByRef Y1 As Single, ByRef X2 As Single, ByRef Y2 As Single, ByRef XP As Single, ByRef YP As Single,
             ByRef XY As Integer) As Single
         'Calculates the length from X,Y(Xp,Yp) to line(X1,Y1-X2,Y2)
         '
@@ -1581,8 +1581,8 @@ Module mSimulation
         End Select
     End Function
     '
-    Function SIP2(ByRef X1, ByRef Y1, ByRef X2, ByRef Y2, ByRef X3,
-                 ByRef Y3, ByRef X4, ByRef Y4, ByRef XY As Integer) As Single
+    Function SIP2(ByRef X1 As Single, ByRef Y1 As Single, ByRef X2 As Single, ByRef Y2 As Single, ByRef X3 As Single,
+                 ByRef Y3 As Single, ByRef X4 As Single, ByRef Y4 As Single, ByRef XY As Integer) As Single
         Dim ua As Single
         Dim denom As Single
         Dim crossXValue, crossYValue As Single

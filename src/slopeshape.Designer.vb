@@ -1,5 +1,18 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class slopeshape
     Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
 
     'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
     'Windows フォーム デザイナーを使用して変更できます。  
@@ -1131,4 +1144,89 @@ Partial Class slopeshape
 
     End Sub
 
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents PanelConfirm As System.Windows.Forms.Panel
+    Friend WithEvents VScroll2 As System.Windows.Forms.VScrollBar
+    Friend WithEvents HScroll2 As System.Windows.Forms.HScrollBar
+    Friend WithEvents btnReset As System.Windows.Forms.Button
+    Friend WithEvents btnSmall As System.Windows.Forms.Button
+    Friend WithEvents btnBig As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents Btn122 As System.Windows.Forms.Button
+    Friend WithEvents Btn129 As System.Windows.Forms.Button
+    Friend WithEvents Btn121 As System.Windows.Forms.Button
+    Friend WithEvents Btn128 As System.Windows.Forms.Button
+    Friend WithEvents Btn120 As System.Windows.Forms.Button
+    Friend WithEvents Btn127 As System.Windows.Forms.Button
+    Friend WithEvents Btn119 As System.Windows.Forms.Button
+    Friend WithEvents Btn126 As System.Windows.Forms.Button
+    Friend WithEvents Btn118 As System.Windows.Forms.Button
+    Friend WithEvents btn125 As System.Windows.Forms.Button
+    Friend WithEvents Btn117 As System.Windows.Forms.Button
+    Friend WithEvents Btn124 As System.Windows.Forms.Button
+    Friend WithEvents Btn116 As System.Windows.Forms.Button
+    Friend WithEvents Btn123 As System.Windows.Forms.Button
+    Friend WithEvents Btn115 As System.Windows.Forms.Button
+    Friend WithEvents Btn114 As System.Windows.Forms.Button
+    Friend WithEvents Btn113 As System.Windows.Forms.Button
+    Friend WithEvents Btn112 As System.Windows.Forms.Button
+    Friend WithEvents Btn111 As System.Windows.Forms.Button
+    Friend WithEvents Btn110 As System.Windows.Forms.Button
+    Friend WithEvents Btn19 As System.Windows.Forms.Button
+    Friend WithEvents Btn18 As System.Windows.Forms.Button
+    Friend WithEvents Btn17 As System.Windows.Forms.Button
+    Friend WithEvents Btn16 As System.Windows.Forms.Button
+    Friend WithEvents Btn15 As System.Windows.Forms.Button
+    Friend WithEvents Btn14 As System.Windows.Forms.Button
+    Friend WithEvents Btn13 As System.Windows.Forms.Button
+    Friend WithEvents Btn12 As System.Windows.Forms.Button
+    Friend WithEvents Btn11 As System.Windows.Forms.Button
+    Friend WithEvents Btn10 As System.Windows.Forms.Button
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents 形状データ読込 As System.Windows.Forms.Button
+    Friend WithEvents 形状データ保存 As System.Windows.Forms.Button
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Option1 As System.Windows.Forms.RadioButton
+    Friend WithEvents btnDataDelete As System.Windows.Forms.Button
+    Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents 規定値に戻す As System.Windows.Forms.Button
+    Friend WithEvents 規定値として保存 As System.Windows.Forms.Button
+    Friend WithEvents btnDeletePara As System.Windows.Forms.Button
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents Combo29 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo28 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo27 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo26 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo25 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo24 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo23 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo22 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo21 As System.Windows.Forms.ComboBox
+    Friend WithEvents Combo20 As System.Windows.Forms.ComboBox
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents mnuCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 End Class

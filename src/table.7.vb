@@ -62,17 +62,17 @@ Partial Public Class table
                     ' the first call. Later calls with the same index change nothing.
                     TabOpened(1) = True
 
-                    Picture2.Item(0).Top = 2
+                    Picture2(0).Top = 2
                     currentTop3 = Picture2(0).Top  '再描画の時、上から表示するため
 
                     If ScreenYsize <= 768 Then
-                        With Frame1.Item(0)
+                        With Frame1(0)
                             'グループボックスのサイズ決定(往きサイズ縮小)
                             .Top = (2850 - temp1) * (SCY1 + 0.03) / 15
                             .Left = 11000 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(0)
+                        With Frm2(0)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 11000 * SCX1 / 15
@@ -108,17 +108,17 @@ Partial Public Class table
                         End With
                         ' Picture2(0) sits at the left edge on small screens and 28 pixels in on
                         ' other screens.
-                        Picture2.Item(0).Left = 0
+                        Picture2(0).Left = 0
                     Else
                         VScroll3.Visible = False
 
-                        With Frame1.Item(0)
+                        With Frame1(0)
                             'グループボックスのサイズ決定
                             .Top = (2850 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(0)
+                        With Frm2(0)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
@@ -151,17 +151,17 @@ Partial Public Class table
                 If TabOpened(2) = False Then
                     TabOpened(2) = True
 
-                    Picture2.Item(1).Top = 2
+                    Picture2(1).Top = 2
                     currentTop4 = Picture2(1).Top  '再描画の時、上から表示するため
 
                     If ScreenYsize <= 768 Then
-                        With Frame1.Item(1)
+                        With Frame1(1)
                             'グループボックスのサイズ決定(往きサイズ縮小)
                             .Top = (2850 - temp1) * (SCY1 + 0.03) / 15
                             .Left = 11000 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(1)
+                        With Frm2(1)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 11000 * SCX1 / 15
@@ -184,17 +184,17 @@ Partial Public Class table
                                 VScroll4.Visible = False
                             End If
                         End With
-                        Picture2.Item(1).Left = 0
+                        Picture2(1).Left = 0
                     Else
                         VScroll4.Visible = False
 
-                        With Frame1.Item(1)
+                        With Frame1(1)
                             'グループボックスのサイズ決定
                             .Top = (2850 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(1)
+                        With Frm2(1)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
@@ -205,7 +205,7 @@ Partial Public Class table
                             .Height = 280
                             .Width = Frame1(1).Left + Frame1(1).Width - .Left
                         End With
-                        Picture2.Item(1).Left = 28
+                        Picture2(1).Left = 28
                     End If
 
                     With Pic2
@@ -224,17 +224,17 @@ Partial Public Class table
                 If TabOpened(3) = False Then
                     TabOpened(3) = True
 
-                    Picture2.Item(2).Top = 2
+                    Picture2(2).Top = 2
                     currentTop5 = Picture2(2).Top  '再描画の時、上から表示するため
 
                     If ScreenYsize <= 768 Then
-                        With Frame1.Item(2)
+                        With Frame1(2)
                             'グループボックスのサイズ決定(往きサイズ縮小)
                             .Top = (2850 - temp1) * (SCY1 + 0.03) / 15
                             .Left = 11000 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(2)
+                        With Frm2(2)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 11000 * SCX1 / 15
@@ -257,17 +257,17 @@ Partial Public Class table
                                 VScroll5.Visible = False
                             End If
                         End With
-                        Picture2.Item(2).Left = 0
+                        Picture2(2).Left = 0
                     Else
                         VScroll5.Visible = False
 
-                        With Frame1.Item(2)
+                        With Frame1(2)
                             'グループボックスのサイズ決定
                             .Top = (2850 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
                         End With
 
-                        With Frm2.Item(2)
+                        With Frm2(2)
                             'グループボックス内のサイズ矯正
                             .Top = (500 - temp1) * SCY1 / 15
                             .Left = 10700 * SCX1 / 15
@@ -279,7 +279,7 @@ Partial Public Class table
                             .Width = Frame1(2).Left + Frame1(2).Width - .Left
                         End With
 
-                        Picture2.Item(2).Left = 28
+                        Picture2(2).Left = 28
                     End If
 
                     With Pic3
@@ -332,7 +332,7 @@ Partial Public Class table
         Panel2(1) = Picture21
         Panel2(2) = Picture22
         For i = 0 To 2
-            Panel2.Item(i).Tag = i
+            Panel2(i).Tag = i
         Next i
 
         Label1(0) = Label100
@@ -341,16 +341,16 @@ Partial Public Class table
         Label1(3) = Label103
         Label1(4) = Label104
         For i = 0 To 4
-            Label1.Item(i).Tag = i
+            Label1(i).Tag = i
         Next i
 
-        'Picture2.Item(i)はキャスト用
+        'Picture2(i)はキャスト用
         Picture2(0) = Picture20
         Picture2(1) = Picture21
         Picture2(2) = Picture22
 
         For i = 0 To 2
-            Picture2.Item(i).Tag = i
+            Picture2(i).Tag = i
         Next i
 
         ' Label7 keys are sparse and not in order. Only the keys assigned here are filled by this
@@ -477,11 +477,11 @@ Partial Public Class table
         Option3(2) = Option32
         Option3(3) = Option33
         For i = 0 To 3
-            Option3.Item(i).Tag = i
+            Option3(i).Tag = i
             ' ControlHandlerDispose undoes each AddHandler here. Calling ControlSetting twice
             ' without it in between would attach a second handler, and every change would then
             ' redraw twice.
-            AddHandler Option3.Item(i).CheckedChanged, AddressOf Option3_CheckedChanged
+            AddHandler Option3(i).CheckedChanged, AddressOf Option3_CheckedChanged
         Next i
 
         Option4(0) = Option40
@@ -489,8 +489,8 @@ Partial Public Class table
         Option4(2) = Option42
         Option4(3) = Option43
         For i = 0 To 3
-            Option4.Item(i).Tag = i
-            AddHandler Option4.Item(i).CheckedChanged, AddressOf Option4_CheckedChanged
+            Option4(i).Tag = i
+            AddHandler Option4(i).CheckedChanged, AddressOf Option4_CheckedChanged
         Next i
 
         Option5(0) = Option50
@@ -498,9 +498,9 @@ Partial Public Class table
         Option5(2) = Option52
         Option5(3) = Option53
         For i = 0 To 3
-            Option5.Item(i).Tag = i
+            Option5(i).Tag = i
 
-            AddHandler Option5.Item(i).CheckedChanged, AddressOf Option5_CheckedChanged
+            AddHandler Option5(i).CheckedChanged, AddressOf Option5_CheckedChanged
 
         Next i
 
@@ -526,7 +526,7 @@ Partial Public Class table
         Command1(1) = Command11
         Command1(2) = Command12
         For i = 0 To 2
-            AddHandler Command1.Item(i).Click, AddressOf Command1_Click
+            AddHandler Command1(i).Click, AddressOf Command1_Click
         Next i
     End Sub
 
@@ -538,13 +538,13 @@ Partial Public Class table
         Dim i As Integer
 
         For i = 0 To 3
-            RemoveHandler Option3.Item(i).CheckedChanged, AddressOf Option3_CheckedChanged
-            RemoveHandler Option4.Item(i).CheckedChanged, AddressOf Option4_CheckedChanged
-            RemoveHandler Option5.Item(i).CheckedChanged, AddressOf Option5_CheckedChanged
+            RemoveHandler Option3(i).CheckedChanged, AddressOf Option3_CheckedChanged
+            RemoveHandler Option4(i).CheckedChanged, AddressOf Option4_CheckedChanged
+            RemoveHandler Option5(i).CheckedChanged, AddressOf Option5_CheckedChanged
         Next i
 
         For i = 0 To 2
-            RemoveHandler Command1.Item(i).Click, AddressOf Command1_Click
+            RemoveHandler Command1(i).Click, AddressOf Command1_Click
         Next i
     End Sub
 #End Region
@@ -603,7 +603,7 @@ Partial Public Class table
 #End Region
 #Region " オプションコントロール関連 "
     '****************************************************************
-    'コントロール(Option3.Item(i))のインデクスを取得してルーチンコール
+    'コントロール(Option3(i))のインデクスを取得してルーチンコール
     '****************************************************************
     Private Sub Option3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' Both flags must be True. Otherwise the change is ignored and Opt3 keeps its old value.

@@ -112,11 +112,6 @@ Partial Public Class table
 #End Region
 
 #Region "OpenGL"
-    Dim hBitmap1 As Integer
-    Dim hBitmap2 As Integer
-    Dim hBitmap3 As Integer
-    Dim hBitmap5 As Integer
-    Dim hBitmap6 As Integer
     ''' <summary>
     ''' XorgOffset and YorgOffset are both Integer and start at 0.
     ''' </summary>
