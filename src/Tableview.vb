@@ -293,7 +293,7 @@ Partial Public Class table
 
 		' Between GetHdc and ReleaseHdc, e.Graphics itself must not be used. Every path through
 		' here has to reach ReleaseHdc.
-		canvasDC = e.Graphics.GetHdc   ' ＤＣを取得する
+		canvasDC = W32.GetHdc(e.Graphics)   ' ＤＣを取得する
 		memBmp = CreateCompatibleDC(canvasDC)
 		OldbmHdl = SelectObject(memBmp, hBitmap0)   '   (後始末用に) 前に選択されていたハンドルを返す
 		m = BitBlt(canvasDC, 0, 0, CType(sender, PictureBox).Width, CType(sender, PictureBox).Height, memBmp, 0, 0, SRCCOPY)
@@ -345,7 +345,7 @@ Partial Public Class table
 
 		照査線表示(canvasDC)
 
-		e.Graphics.ReleaseHdc(canvasDC)   ' ＤＣを解放する
+		W32.ReleaseHdc(canvasDC)   ' ＤＣを解放する
 
 	End Sub
 	Private Sub SSTab1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles SSTab1.SelectedIndexChanged

@@ -1,8 +1,5 @@
 Imports Evlatia.mPrint
-Imports Evlatia.mParameter
 Imports Evlatia.mPublicVar
-Imports Evlatia.mFormPaint
-Imports Evlatia.mFormPanning
 Imports Evlatia.mDraw
 
 Partial Public Class frmMain
@@ -49,7 +46,7 @@ Partial Public Class frmMain
     '###########################################################################################
     '###   結果一覧
     '###########################################################################################
-    Private Sub 分析結果一覧_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 分析結果一覧_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 分析結果一覧.Click
 
         ' Every command here is ignored while a line is being moved in the plot form. NewForm is
         ' tested for Nothing first because it can be Nothing.
@@ -100,7 +97,7 @@ Partial Public Class frmMain
         PrintPage(CType(sender, System.Drawing.Printing.PrintDocument), e)
     End Sub
 
-    Private Sub 印刷プレビューToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 印刷プレビューToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 印刷プレビューToolStripButton1.Click
 
         '---印刷プレビュー中は終了
         If Flagsimu = True Then Exit Sub
@@ -120,16 +117,16 @@ Partial Public Class frmMain
     '##########################################################################################
     '    印刷メニュー
     '##########################################################################################
-    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs)
+    Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintEventArgs) Handles PrintDocument1.BeginPrint
         ' Lets pending window messages run before the first page is produced.
         Application.DoEvents()
     End Sub
 
-    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)
+    Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles PrintDocument1.PrintPage
         PrintPage(CType(sender, System.Drawing.Printing.PrintDocument), e)
     End Sub
 
-    Private Sub 印刷ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 印刷ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 印刷ToolStripButton1.Click
 
         '---印刷中は終了
         If Flagsimu = True Then Exit Sub
@@ -143,7 +140,7 @@ Partial Public Class frmMain
         ' The print work runs from the timer tick, after this click handler has returned.
         Me.TimerPrinter.Start()
     End Sub
-    Private Sub TimerPrinter_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerPrinter_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerPrinter.Tick
         ' Stopped first because the print dialog pumps messages. A running timer would tick again
         ' and re-enter this handler.
         CType(sender, Timer).Stop()
@@ -225,7 +222,7 @@ Partial Public Class frmMain
     '###########################################################################################
     '###   ヘルプメニュー
     '###########################################################################################
-    Private Sub ヘルプToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ヘルプToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ヘルプToolStripButton1.Click
 
         If Not NewForm Is Nothing Then
             If NewForm.FlagLineMove Then
@@ -257,7 +254,7 @@ Partial Public Class frmMain
         Help.ShowHelp(Me, strHelpFile)
     End Sub
 
-    Private Sub mnuversionInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuversionInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuversionInfo.Click
         If Not NewForm Is Nothing Then
             If NewForm.FlagLineMove Then
                 Exit Sub
@@ -267,7 +264,7 @@ Partial Public Class frmMain
         frmVersion.ShowDialog()
     End Sub
 
-    Private Sub mnuTopicSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTopicSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTopicSearch.Click
         If Not NewForm Is Nothing Then
             If NewForm.FlagLineMove Then
                 Exit Sub
@@ -281,7 +278,7 @@ Partial Public Class frmMain
     '############################################################################################
     '###   分析設定
     '############################################################################################
-    Private Sub 分析設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 分析設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 分析設定.Click
 
         If Not NewForm Is Nothing Then
             If NewForm.FlagLineMove Then
@@ -301,20 +298,20 @@ Partial Public Class frmMain
     '###########################################################################################
     '###   Frame書込み
     '###########################################################################################
-    Private Sub Frame1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Frame1_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Frame1.Paint
         GroupBoxDraw3DStyle(Frame1, e.Graphics)
     End Sub
 
-    Private Sub Frame2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Frame2_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Frame2.Paint
 
         GroupBoxDraw3DStyle(Frame2, e.Graphics)
     End Sub
 
-    Private Sub Frame3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Frame3_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Frame3.Paint
         GroupBoxDraw3DStyle(Frame3, e.Graphics)
     End Sub
 
-    Private Sub Frame4_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs)
+    Private Sub Frame4_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Frame4.Paint
         GroupBoxDraw3DStyle(Frame4, e.Graphics)
     End Sub
 
@@ -322,7 +319,7 @@ Partial Public Class frmMain
     '########################################################################################
     '   VScroll1_ValueChanged
     '########################################################################################
-    Private Sub VScroll1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub VScroll1_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles VScroll1.ValueChanged
         ' Scrolls the panel by moving its top upward. A value of 0 shows its top edge.
         Panel2.Top = -VScroll1.Value
     End Sub
@@ -330,62 +327,62 @@ Partial Public Class frmMain
     '###########################################################################################
     '###   新規
     '###########################################################################################
-    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNew.Click
         新規作成ToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   ファイルを開く
     '###########################################################################################
-    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOpen.Click
         開くToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   上書き保存
     '###########################################################################################
-    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
         上書き保存ToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   名前を付けて保存
     '###########################################################################################
-    Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSaveAs_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSaveAs.Click
         名前を付けて保存ToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   印刷
     '###########################################################################################
-    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPrint.Click
         印刷ToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   印刷プレビュー
     '###########################################################################################
-    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPreview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPreview.Click
         印刷プレビューToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   軌跡図DXF保存
     '###########################################################################################
-    Private Sub mnuTraceSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTraceSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraceSave.Click
         軌跡図DXF保存ToolStripButton1.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   終了
     '###########################################################################################
-    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuExit.Click
         ' Closing is refused while a simulation runs.
         If Flagsimu Then Exit Sub
         Me.Close()
     End Sub
 
-    Private Sub 軌跡図DXF保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 軌跡図DXF保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 軌跡図DXF保存ToolStripButton1.Click
 
         '---DXF書込み中は終了
         If Flagsimu = True Then Exit Sub
@@ -408,91 +405,91 @@ Partial Public Class frmMain
     '####################################################################################
     '    初期設定メニュー
     '####################################################################################
-    Private Sub mnuInitialSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInitialSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInitialSetting.Click
         初期設定.PerformClick()
     End Sub
 
     '######################################################################################
     '    地形条件メニュー
     '######################################################################################
-    Private Sub mnuLandCondition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuLandCondition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLandCondition.Click
         地形条件.PerformClick()
     End Sub
 
     '######################################################################################
     '    落石条件メニュー
     '######################################################################################
-    Private Sub mnuRockCondition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuRockCondition_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRockCondition.Click
         落石条件.PerformClick()
     End Sub
 
     '######################################################################################
     '    開始メニュー
     '######################################################################################
-    Private Sub mnuSimuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSimuStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSimuStart.Click
         開始.PerformClick()
     End Sub
 
     '#######################################################################################
     '    中止メニュー
     '#######################################################################################
-    Private Sub mnuSimuHalt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuSimuHalt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSimuHalt.Click
         中止.PerformClick()
     End Sub
 
     '###########################################################################################
     '###   軌跡図表示
     '###########################################################################################
-    Private Sub mnuTraceShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuTraceShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTraceShow.Click
         軌跡図表示.PerformClick()
     End Sub
 
     '#########################################################################################
     '###   計算過程表示
     '#########################################################################################
-    Private Sub mnuMonitor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMonitor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMonitor.Click
         計算過程表示.PerformClick()
     End Sub
 
     '########################################################################################
     '###   照査点設定
     '########################################################################################
-    Private Sub mnuInspectPointSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInspectPointSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInspectPointSetting.Click
         照査点設定.PerformClick()
     End Sub
 
     '#######################################################################################
     '###   分析設定
     '#######################################################################################
-    Private Sub mnuAnalySetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuAnalySetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuAnalySetting.Click
         分析設定.PerformClick()
     End Sub
 
     '#######################################################################################
     '###   照査点1分析
     '#######################################################################################
-    Private Sub mnuInspectAnaly1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInspectAnaly1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInspectAnaly1.Click
         照査点1分析.PerformClick()
     End Sub
 
     '#######################################################################################
     '###   照査点2分析
     '#######################################################################################
-    Private Sub mnuInspectAnaly2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInspectAnaly2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInspectAnaly2.Click
         照査点2分析.PerformClick()
     End Sub
 
     '#######################################################################################
     '###   照査点3分析
     '#######################################################################################
-    Private Sub mnuInspectAnaly3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuInspectAnaly3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInspectAnaly3.Click
         照査点3分析.PerformClick()
     End Sub
 
     '#######################################################################################
     '###   結果一覧表示
     '#######################################################################################
-    Private Sub mnuresultShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuresultShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuresultShow.Click
         分析結果一覧.PerformClick()
     End Sub
 
@@ -500,7 +497,7 @@ Partial Public Class frmMain
     ''' Returns without opening the dialog unless Flagsimu is False, Flag0 is True and no line is
     ''' being moved.
     ''' </summary>
-    Private Sub 登録編集_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 登録編集_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 登録編集.Click
 
         '---Simuの乱数使用開始後は終了
         If Flagsimu = True Then Exit Sub
@@ -520,19 +517,19 @@ Partial Public Class frmMain
     '###########################################################################################
     ' 試行回数
     '###########################################################################################
-    Private Sub Combo1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Combo1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Combo1.SelectedIndexChanged
         開始.Select()
     End Sub
 
     '###########################################################################################
-    Private Sub Text1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text1_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text1.Enter
         ' The range is shown only as a hint. These handlers do not check the value.
         StatusStrip1.Items.Item(0).Text = "試行回数入力範囲  ---  20 ～ 600 回"
 
     End Sub
 
     '---入力文字を数字のみ---/
-    Private Sub Text1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text1_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text1.KeyPress
 
         '####################################################
         Select Case e.KeyChar
@@ -547,18 +544,18 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Text1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text1_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text1.Leave
         StatusStrip1.Items.Item(0).Text = "計算条件"
 
     End Sub
 
-    Private Sub Text2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text2_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text2.Enter
         ' The range is shown only as a hint. These handlers do not check the value.
         StatusStrip1.Items.Item(0).Text = "時間刻み入力範囲  ---  0.01 ～ 0.50 sec"
 
     End Sub
 
-    Private Sub Text2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Text2_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Text2.KeyPress
         Dim lngPoint As Integer
         Dim str As String
         Dim strLeft As String
@@ -599,7 +596,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub Text2_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Text2_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text2.Leave
         StatusStrip1.Items.Item(0).Text = "計算条件"
     End Sub
 
@@ -636,7 +633,7 @@ Partial Public Class frmMain
     '##############################################################################################
     '   ページ設定
     '##############################################################################################
-    Private Sub mnuPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPageSetting_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPageSetting.Click
         ' Opens the same dialog as ページ設定ToolStripMenuItem2_Click.
         frmPageSetting.ShowDialog()
     End Sub

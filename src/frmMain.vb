@@ -9,7 +9,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   地形条件ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 地形条件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 地形条件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 地形条件.Click
 
         ' Flagsimu is True during a run, and FlagLineMove is True while a zoom rectangle is being
         ' chosen. In either state the click is ignored; the same pair of guards opens every
@@ -60,7 +60,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   ズームインボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 拡大ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 拡大ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 拡大ToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -94,7 +94,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   ズームアウトボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 縮小ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 縮小ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 縮小ToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -124,7 +124,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   全体表示ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 全体表示ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 全体表示ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全体表示ToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -145,7 +145,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   初期条件設定ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 初期設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 初期設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 初期設定.Click
 
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
@@ -194,7 +194,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   落石条件設定ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 落石条件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 落石条件_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 落石条件.Click
 
         If mSimulation.Flagsimu Then Exit Sub
         mSimulation.FlagScreen = False
@@ -243,7 +243,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   開始ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 開始_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 開始_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開始.Click
         Dim retMessage As Long
         Dim i As Integer
         Dim value1, value2 As Single
@@ -486,7 +486,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   経過表示ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 計算過程表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 計算過程表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 計算過程表示.Click
         Dim retMessage As Long
         Dim retMSG As String
 
@@ -555,7 +555,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   新規作成ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 新規作成ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 新規作成ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新規作成ToolStripButton1.Click
         Dim retMessage As DialogResult
 
         If Not mDraw.NewForm Is Nothing Then
@@ -597,7 +597,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '  名前を付けて保存するボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 名前を付けて保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 名前を付けて保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 名前を付けて保存ToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -609,7 +609,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   上書き保存ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 上書き保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 上書き保存ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上書き保存ToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -621,7 +621,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   ファイルを開くボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 開くToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 開くToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 開くToolStripButton1.Click
         If mSimulation.Flagsimu Then Exit Sub
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -633,7 +633,7 @@ Partial Public Class frmMain
     '-------------------------------------------------------------
     '   照査点設定ボタンのクリックイベントプロシージャ
     '-------------------------------------------------------------
-    Private Sub 照査点設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 照査点設定_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 照査点設定.Click
 
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -678,7 +678,7 @@ Partial Public Class frmMain
     '--------------------------------------------------------------------
     '   軌跡図設定ボタンのクリックイベントプロシージャ
     '--------------------------------------------------------------------
-    Private Sub 軌跡図表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 軌跡図表示_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 軌跡図表示.Click
         Dim retMSG As String
 
         If Not mDraw.NewForm Is Nothing Then
@@ -798,6 +798,118 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Design height of Panel2, the step panel. MDIフォームコントロール再配置 scales the panel to
+    ''' YY times its argument.
+    ''' </summary>
+    Private YY As Single
+
+    '-------------------------------------------------------------
+    '   メインフォームのロード
+    '-------------------------------------------------------------
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' The separator must be set before InitialSetting builds the settings paths.
+        mInitial.m_strPathSeparatorChar = System.IO.Path.DirectorySeparatorChar
+        mInitial.InitialSetting()
+
+        ' A .frs file always holds 50 slope rows. The trial version greys the terrain grid rows
+        ' from MaxRow on (slopeshape), so it can enter only MaxRow points.
+        If mDraw.FlagPassWord Then
+            mDraw.MaxRow = 50
+        Else
+            mDraw.MaxRow = 10
+        End If
+
+        ' Grid-pitch candidates in ascending order. mFileOpen and slopeshape take the first entry
+        ' at or above a tenth of the larger slope span, reading indices 0 to 11.
+        Dim pitch() As Integer = {0, 1, 2, 5, 10, 20, 50, 100, 200, 500, 1000, 2000}
+        pitch.CopyTo(mDraw.PitchArray, 0)
+
+        ' Pixels per point: the drawing routines make their font heights as 9 * CPointToPixelY.
+        Using gr As Graphics = Me.CreateGraphics()
+            mDraw.CPointToPixelX = gr.DpiX / 72
+            mDraw.CPointToPixelY = gr.DpiY / 72
+        End Using
+
+        ' Screen values for the step panel below and for the MDI children's drawing area
+        ' (MaxScaleWidth/Height from 解像度変数設定).
+        Me.WindowState = FormWindowState.Maximized
+        mDraw.ScreenXsize = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Width
+        mDraw.ScreenYsize = System.Windows.Forms.Screen.PrimaryScreen.Bounds.Height
+        mDraw.ScreenBTY = mDraw.ScreenYsize - System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Height
+        mDraw.ScreenBTX = mDraw.ScreenXsize - System.Windows.Forms.Screen.PrimaryScreen.WorkingArea.Width
+        mDraw.MDIY = Me.Height - Me.ClientRectangle.Height + MenuStrip1.Height + ToolStrip1.Height
+        mDraw.MDIX = Me.Width - Me.ClientRectangle.Width + Panel1.Width
+
+        YY = Panel2.Height
+        If mDraw.ScreenYsize = 768 Then MDIフォームコントロール再配置(633 / YY)
+        mDraw.解像度変数設定(mDraw.m_SCX, mDraw.m_SCY)
+        SetScrollBar()
+
+        mDraw.FileNew()
+
+        AddHandler SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_UserPreferencesChanged
+
+    End Sub
+
+    '-------------------------------------------------------------
+    '   メインフォームを閉じる
+    '-------------------------------------------------------------
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+
+        RemoveHandler SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_UserPreferencesChanged
+
+        ' Option.ini in the layout InitialSetting reads: version, the six folders, then the
+        ' slopeshape window (Left, Top, Width, Height, WindowState).
+        Dim strOption() As String = {mFileSave.NewVersion, mInitial.m_SlopeShapeFolderPath, mFileSave.m_EvlatiaFolderPath, _
+            mInitial.m_DataFileFolderPath, mInitial.m_MonitorFileFolderPath, mInitial.m_PDFPrintFolderPath, _
+            mInitial.m_DXFoutputFolderPath, mPublicVar.m_slopeshapeLeft.ToString, mPublicVar.m_slopeshapeTop.ToString, _
+            mPublicVar.m_slopeshapeWidth.ToString, mPublicVar.m_slopeshapeHeight.ToString, CInt(mPublicVar.m_slopeshapeWindowState).ToString}
+        System.IO.File.WriteAllLines(mInitial.GetSettingFileFolderPath() & mInitial.m_strPathSeparatorChar & "Option.ini", strOption, System.Text.Encoding.GetEncoding("shift_jis"))
+
+        ' The splash stays open behind the main window. Closing it too ends the program.
+        frmSplash.Close()
+
+    End Sub
+
+    '-------------------------------------------------------------
+    '   中止ボタンのクリックイベントプロシージャ
+    '-------------------------------------------------------------
+    Private Sub 中止_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 中止.Click
+        ' mSimulation.Simulate polls m_bAbort and stops the run; it clears the flag when it starts.
+        mSimulation.m_bAbort = True
+    End Sub
+
+    '--------------------------------------------------------------------
+    '   ステップパネルを画面の高さに合わせて縦に伸縮する
+    '--------------------------------------------------------------------
+    Private Sub MDIフォームコントロール再配置(ByVal sngScale As Single)
+        ' Panel2 and its buttons, frames and lamps are scaled vertically so that the panel is
+        ' sngScale * YY high. A scale of 1 gives the design layout again.
+        Panel2.Scale(New SizeF(1, sngScale * YY / Panel2.Height))
+    End Sub
+
+    '--------------------------------------------------------------------
+    '   VScroll1 の設定 (Panel2 が Panel1 に収まらない時だけ表示する)
+    '--------------------------------------------------------------------
+    Private Sub SetScrollBar()
+        ' Back to the top; VScroll1_ValueChanged keeps Panel2.Top at -VScroll1.Value.
+        VScroll1.Value = 0
+        Panel2.Top = 0
+        If Panel1.ClientSize.Height < Panel2.Height Then
+            ' VScroll1 sits right of Panel2 and Panel1 widens to show it. The largest value a user
+            ' can reach is Maximum - LargeChange + 1, the part of Panel2 below Panel1.
+            VScroll1.SetBounds(Panel2.Width, 0, VScroll1.Width, Panel1.ClientSize.Height)
+            VScroll1.LargeChange = Panel1.ClientSize.Height
+            VScroll1.SmallChange = 30
+            VScroll1.Maximum = Panel2.Height - 1
+            Panel1.Width = Panel2.Width + VScroll1.Width
+        Else
+            Panel1.Width = Panel2.Width
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Waits st milliseconds while keeping the window responsive. Messages are pumped only when
     ''' input arrives, so the loop does not spin the CPU. MsgWaitForMultipleObjects is given no
     ''' handles, so a return of 0 means input is queued. A timeout return skips DoEvents and the
@@ -829,7 +941,7 @@ Partial Public Class frmMain
     '----------------------------------------------------------------------------------
     '   「照査点設定」サブメニューをクリックした時のクリックイベントプロシージャ
     '----------------------------------------------------------------------------------
-    Private Sub 照査点1分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 照査点1分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 照査点1分析.Click
 
 
 
@@ -876,7 +988,7 @@ Partial Public Class frmMain
         table.Show()
 
     End Sub
-    Private Sub 照査点2分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 照査点2分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 照査点2分析.Click
 
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub
@@ -920,7 +1032,7 @@ Partial Public Class frmMain
 
     End Sub
 
-    Private Sub 照査点3分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 照査点3分析_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 照査点3分析.Click
 
         If Not mDraw.NewForm Is Nothing Then
             If mDraw.NewForm.FlagLineMove Then Exit Sub

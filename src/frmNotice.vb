@@ -3,8 +3,6 @@ Option Explicit On
 Imports Microsoft.VisualBasic.FileIO
 Imports Microsoft.VisualBasic
 Imports Evlatia.mPublicVar
-Imports Evlatia.mParameter
-Imports Evlatia.mGeometry
 
 ''' <summary>
 ''' Warning dialog for a vertical terrain end. It beeps on load.

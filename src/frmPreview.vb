@@ -53,7 +53,9 @@ Public Class frmPreview
         ' The printer chosen here becomes the main window's printer for later use.
         frmMain.PrintDocument1.PrinterSettings = Me.PrintDocument1.PrinterSettings
     End Sub
-    Public Declare Function SendMessage Lib "user32.dll" Alias "SendMessageA" (ByVal hWnd As Integer, ByVal MSG As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+    Public Shared Function SendMessage(ByVal hWnd As Integer, ByVal MSG As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+        Return W32.SendMessage(hWnd, MSG, wParam, lParam)
+    End Function
 
 
     Private Sub frmPreview_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -29,33 +29,47 @@ Module mAPIfunction
 	''' crColor is &amp;H00BBGGRR, so pure red is &amp;HFF. If nWidth is above 1, only PS_SOLID and
 	''' PS_NULL keep their style.
 	''' </summary>
-	Public Declare Function CreatePen Lib "GDI32" (ByVal fnPenStyle As Integer, ByVal nWidth As Integer, ByVal crColor As Integer) As Integer
+	Public Function CreatePen(ByVal fnPenStyle As Integer, ByVal nWidth As Integer, ByVal crColor As Integer) As Integer
+		Return W32.CreatePen(fnPenStyle, nWidth, crColor)
+	End Function
 	''' <summary>
 	''' Every pen, brush, font, region and bitmap created here must be freed with this. Deselect it
 	''' from any DC first.
 	''' </summary>
-	Public Declare Function DeleteObject Lib "gdi32" (ByVal hObject As Integer) As Integer
+	Public Function DeleteObject(ByVal hObject As Integer) As Integer
+		Return W32.DeleteObject(hObject)
+	End Function
 	''' <summary>
 	''' The A alias passes strings as ANSI, so characters outside the current code page are not
 	''' drawn as written.
 	''' </summary>
-	Public Declare Function CreateFont Lib "gdi32" Alias "CreateFontA" (ByVal h As Integer, ByVal W As Integer, ByVal E As Integer, ByVal O As Integer, ByVal p4 As Integer, ByVal i As Integer, ByVal u As Integer, ByVal S As Integer, ByVal C As Integer, ByVal OP As Integer, ByVal CP As Integer, ByVal Q As Integer, ByVal PAF As Integer, ByRef F As String) As Integer
+	Public Function CreateFont(ByVal h As Integer, ByVal W As Integer, ByVal E As Integer, ByVal O As Integer, ByVal p4 As Integer, ByVal i As Integer, ByVal u As Integer, ByVal S As Integer, ByVal C As Integer, ByVal OP As Integer, ByVal CP As Integer, ByVal Q As Integer, ByVal PAF As Integer, ByRef F As String) As Integer
+		Return W32.CreateFont(h, W, E, O, p4, i, u, S, C, OP, CP, Q, PAF, F)
+	End Function
 	''' <summary>
 	''' The return value is the object that was selected before. Select it back before deleting the
 	''' new one.
 	''' </summary>
-	Public Declare Function SelectObject Lib "gdi32" (ByVal hdc As Integer, ByVal hObject As Integer) As Integer
+	Public Function SelectObject(ByVal hdc As Integer, ByVal hObject As Integer) As Integer
+		Return W32.SelectObject(hdc, hObject)
+	End Function
 	''' <summary>
 	''' nCount sets how many characters are drawn, normally Len(lpString).
 	''' </summary>
-	Public Declare Function TextOut Lib "gdi32" Alias "TextOutA" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByRef lpString As String, ByVal nCount As Integer) As Integer
+	Public Function TextOut(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByRef lpString As String, ByVal nCount As Integer) As Integer
+		Return W32.TextOut(hdc, x, y, lpString, nCount)
+	End Function
 	
 	Public Const STRETCH_DELETESCANS As Integer = 3
 	Public Const STRETCH_HALFTONE As Integer = 4
 	
-	Declare Function SetTextColor Lib "gdi32.dll" (ByVal hdc As Integer, ByVal crColor As Integer) As Integer
+	Function SetTextColor(ByVal hdc As Integer, ByVal crColor As Integer) As Integer
+		Return W32.SetTextColor(hdc, crColor)
+	End Function
 	
-	Public Declare Function CreateSolidBrush Lib "gdi32" (ByVal crColor As Integer) As Integer
+	Public Function CreateSolidBrush(ByVal crColor As Integer) As Integer
+		Return W32.CreateSolidBrush(crColor)
+	End Function
 	
 	Public Const DIB_PAL_COLORS As Integer = 1
 	Public Const DIB_RGB_COLORS As Integer = 0
@@ -115,20 +129,30 @@ Module mAPIfunction
 	''' ppvBits receives the address of the pixel memory. That memory belongs to the returned bitmap
 	''' and is freed when DeleteObject releases it.
 	''' </summary>
-	Public Declare Function CreateDIBSection Lib "gdi32.dll" (ByVal hdc As IntPtr, ByRef pbmi As BITMAPINFO, ByVal iUsage As Integer, ByRef ppvBits As Integer, ByVal hSection As Integer, ByVal dwOffset As Integer) As Integer
+	Public Function CreateDIBSection(ByVal hdc As IntPtr, ByRef pbmi As BITMAPINFO, ByVal iUsage As Integer, ByRef ppvBits As Integer, ByVal hSection As Integer, ByVal dwOffset As Integer) As Integer
+		Return W32.CreateDIBSection(hdc, pbmi, iUsage, ppvBits, hSection, dwOffset)
+	End Function
 	
 	Public Const SRCCOPY As Integer = &HCC0020
 	Public Const WHITENESS As Integer = &HFF0062
 	Public Const PATCOPY As Integer = &HF00021
 	
-	Public Declare Function PatBlt Lib "gdi32.dll" (ByVal hdc As Integer, ByVal nXLeft As Integer, ByVal nYLeft As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal dwRop As Integer) As Integer
-	Public Declare Function BitBlt Lib "gdi32" (ByVal hDestDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
+	Public Function PatBlt(ByVal hdc As Integer, ByVal nXLeft As Integer, ByVal nYLeft As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal dwRop As Integer) As Integer
+		Return W32.PatBlt(hdc, nXLeft, nYLeft, nWidth, nHeight, dwRop)
+	End Function
+	Public Function BitBlt(ByVal hDestDC As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal dwRop As Integer) As Integer
+		Return W32.BitBlt(hDestDC, x, y, nWidth, nHeight, hSrcDC, xSrc, ySrc, dwRop)
+	End Function
 	Public Declare Function StretchBlt Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hSrcDC As Integer, ByVal xSrc As Integer, ByVal ySrc As Integer, ByVal nSrcWidth As Integer, ByVal nSrcHeight As Integer, ByVal dwRop As Integer) As Integer
 	''' <summary>
 	''' Release the DC with DeleteDC after deselecting any bitmap selected into it.
 	''' </summary>
-	Public Declare Function CreateCompatibleDC Lib "gdi32" (ByVal hdc As Integer) As Integer
-	Public Declare Function DeleteDC Lib "gdi32" (ByVal hdc As Integer) As Integer
+	Public Function CreateCompatibleDC(ByVal hdc As Integer) As Integer
+		Return W32.CreateCompatibleDC(hdc)
+	End Function
+	Public Function DeleteDC(ByVal hdc As Integer) As Integer
+		Return W32.DeleteDC(hdc)
+	End Function
 	
 	Public Const MB_ICONEXCLAMATION As Integer = &H30s
 	Public Const MB_ICONASTERISK As Integer = &H40s
@@ -136,14 +160,20 @@ Module mAPIfunction
 	Public Const MB_ICONQUESTION As Short = &H20s
 	
 	
-	Public Declare Function MessageBeep Lib "user32" (ByVal uType As Integer) As Integer
+	Public Function MessageBeep(ByVal uType As Integer) As Integer
+		Return W32.MessageBeep(uType)
+	End Function
 	Public Declare Function MsgWaitForMultipleObjects Lib "user32" (ByVal nCount As Integer, ByVal pHandles As Integer, ByVal fWaitAll As Integer, ByVal dwMilliseconds As Integer, ByVal dwWakeMask As Integer) As Integer
 	
 	''' <summary>
 	''' X3 and Y3 are the width and height of the ellipse that rounds each corner.
 	''' </summary>
-	Public Declare Function CreateRoundRectRgn Lib "gdi32" (ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, ByVal X3 As Integer, ByVal Y3 As Integer) As Integer
-	Public Declare Function Ellipse Lib "gdi32" (ByVal hDC As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+	Public Function CreateRoundRectRgn(ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer, ByVal X3 As Integer, ByVal Y3 As Integer) As Integer
+		Return W32.CreateRoundRectRgn(X1, Y1, X2, Y2, X3, Y3)
+	End Function
+	Public Function Ellipse(ByVal hDC As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+		Return W32.Ellipse(hDC, X1, Y1, X2, Y2)
+	End Function
 	
 	Public Const DEFAULT_PITCH As Short = 0
 	Public Const DEFAULT_CHARSET As Short = 1
@@ -157,7 +187,9 @@ Module mAPIfunction
 	Public Const OUT_DEFAULT_PRECIS As Short = 0
 	Public Const CLIP_DEFAULT_PRECIS As Short = 0
 	
-	Public Declare Function SetBkMode Lib "gdi32" (ByVal hdc As Integer, ByVal iBkMode As Integer) As Integer
+	Public Function SetBkMode(ByVal hdc As Integer, ByVal iBkMode As Integer) As Integer
+		Return W32.SetBkMode(hdc, iBkMode)
+	End Function
 	Public Declare Function SetBkColor Lib "gdi32" (ByVal hdc As Integer, ByVal crColor As Integer) As Integer
 	Public Declare Function SetMapMode Lib "gdi32" (ByVal hdc As Integer, ByVal nMapMode As Integer) As Integer
 	
@@ -167,11 +199,17 @@ Module mAPIfunction
 	''' Pass 0 for lpDTParams to use no extra parameters. With DT_CALCRECT, lprc is resized and
 	''' nothing is drawn.
 	''' </summary>
-	Public Declare Function DrawTextExLong Lib "user32" Alias "DrawTextExA" (ByVal hdc As Integer, ByVal lpchText As String, ByVal cchText As Integer, ByRef lprc As RectEx, ByVal dwDTFormat As Integer, ByVal lpDTParams As Integer) As Integer
+	Public Function DrawTextExLong(ByVal hdc As Integer, ByVal lpchText As String, ByVal cchText As Integer, ByRef lprc As RectEx, ByVal dwDTFormat As Integer, ByVal lpDTParams As Integer) As Integer
+		Return W32.DrawTextEx(hdc, lpchText, cchText, lprc, dwDTFormat, lpDTParams)
+	End Function
 	
-	Public Declare Function SetRect Lib "user32" (ByRef lpRect As RectEx, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+	Public Function SetRect(ByRef lpRect As RectEx, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+		Return W32.SetRect(lpRect, X1, Y1, X2, Y2)
+	End Function
 	Public Declare Function InflateRect Lib "user32" (ByRef lpRect As RectEx, ByVal X As Integer, ByVal Y As Integer) As Integer
-	Public Declare Function OffsetRect Lib "user32" (ByRef lpRect As RectEx, ByVal X As Integer, ByVal Y As Integer) As Integer
+	Public Function OffsetRect(ByRef lpRect As RectEx, ByVal X As Integer, ByVal Y As Integer) As Integer
+		Return W32.OffsetRect(lpRect, X, Y)
+	End Function
 	Public Declare Function CopyRect Lib "user32" (ByRef lpDestRect As RectEx, ByRef lpSourceRect As RectEx) As Integer
 	''' <summary>
 	''' Points on the right or bottom edge count as outside.
@@ -230,7 +268,9 @@ Module mAPIfunction
 	Public Declare Function GetSystemMetrics Lib "user32" (ByVal nIndex As Integer) As Integer
 	Public Const SM_CYCAPTION As Long = 4 ' height of normal caption
 	
-	Public Declare Function RectangleEx Lib "gdi32" Alias "Rectangle" (ByVal hdc As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+	Public Function RectangleEx(ByVal hdc As Integer, ByVal X1 As Integer, ByVal Y1 As Integer, ByVal X2 As Integer, ByVal Y2 As Integer) As Integer
+		Return W32.RectangleEx(hdc, X1, Y1, X2, Y2)
+	End Function
 	
 	
 	Public Const ALTERNATE As Integer = 1 ' Selects alternate mode (fills area between
@@ -239,9 +279,13 @@ Module mAPIfunction
 	Public Const WINDING As Integer = 2 ' Selects winding mode (fills any region that
 	' has a nonzero winding value)
 	
-	Public Declare Function CreatePolygonRgn Lib "gdi32" (ByVal lpPoint() As POINTAPI, ByVal nCount As Integer, ByVal nPolyFillMode As Integer) As Integer
+	Public Function CreatePolygonRgn(ByVal lpPoint() As POINTAPI, ByVal nCount As Integer, ByVal nPolyFillMode As Integer) As Integer
+		Return W32.CreatePolygonRgn(lpPoint, nCount, nPolyFillMode)
+	End Function
 	
-	Declare Function PaintRgn Lib "gdi32" (ByVal hdc As Integer, ByVal hRgn As Integer) As Integer
+	Function PaintRgn(ByVal hdc As Integer, ByVal hRgn As Integer) As Integer
+		Return W32.PaintRgn(hdc, hRgn)
+	End Function
 	
 	
 	
@@ -256,7 +300,9 @@ Module mAPIfunction
 	Public Const BS_SOLID As Integer = 0
 	Public Const BS_HOLLOW As Integer = 1
 	
-	Declare Function ExtCreatePenInt Lib "gdi32" Alias "ExtCreatePen" (ByVal dwPenStyle As Integer, ByVal dwWidth As Integer, ByRef lplb As LOGBRUSH, ByVal dwStyleCount As Integer, ByVal lpStyle As Integer) As Integer
+	Function ExtCreatePenInt(ByVal dwPenStyle As Integer, ByVal dwWidth As Integer, ByRef lplb As LOGBRUSH, ByVal dwStyleCount As Integer, ByVal lpStyle As Integer) As Integer
+		Return W32.ExtCreatePen(dwPenStyle, dwWidth, lplb, dwStyleCount, lpStyle)
+	End Function
 	
 	''' <summary>
 	''' Only one window can be locked at a time. Pass 0 to unlock it.

@@ -224,6 +224,46 @@ Module mDraw
 
     End Sub
 
+    '新規作成
+    ''' <summary>
+    ''' Starts a new, empty project: the state the program starts in. The callers close the views
+    ''' first. The file name is forgotten, so 上書き保存 asks for one.
+    ''' </summary>
+    Public Sub FileNew()
+        ' Resets the analysis state, Combo1, the title, Pic6/Pic7 and the result buttons and menus.
+        外部変数初期化()
+
+        flg(0) = False : flg(1) = False : flg(2) = False : flg(3) = False
+        B0i = 1
+        strDataName = "" : strTitle = "" : strComment = ""
+        System.Array.Clear(strXYShape, 0, strXYShape.Length)
+        System.Array.Clear(strMu, 0, strMu.Length)
+        System.Array.Clear(strCL, 0, strCL.Length)
+        System.Array.Clear(CmbIndex, 0, CmbIndex.Length)
+        System.Array.Clear(ParaName, 0, ParaName.Length)
+        System.Array.Clear(ParaMatrix, 0, ParaMatrix.Length)
+        System.Array.Clear(IMCmbIndex, 0, IMCmbIndex.Length)
+        mFileSave.m_EvlatiaFilePath = ""
+        mFileSave.m_EvlatiaFileName = ""
+        NewFormCaption = ""
+
+        With frmMain
+            If .Pic1.Image IsNot Nothing Then .Pic1.Image.Dispose() : .Pic1.Image = Nothing
+            If .Pic2.Image IsNot Nothing Then .Pic2.Image.Dispose() : .Pic2.Image = Nothing
+            ' Step lamps: red until a step is done, grey until the run can start.
+            .Pic1G.Visible = False : .Pic1R.Visible = True
+            .Pic2G.Visible = False : .Pic2R.Visible = True
+            .Pic3G.Visible = False : .Pic3R.Visible = True
+            .Pic4D.Visible = True : .Pic4W.Visible = False : .Pic4Y.Visible = False
+            .Pic5D.Visible = True : .Pic5W.Visible = False
+            For Each btn As Control In .Frame4.Controls : btn.BackColor = System.Drawing.Color.White : Next
+            For Each btn As Control In .Frame1.Controls : btn.BackColor = System.Drawing.Color.White : Next
+            .開始.Enabled = True
+            .Text1.Text = ""
+            .Text2.Text = ""
+        End With
+    End Sub
+
     ''' <summary>
     ''' m_SCX is the width divided by 1280 and m_SCY the height divided by 1024 for the listed
     ''' sizes. Sizes not listed keep scale 1, slopeLeft 137 and slopeTop 50.
@@ -368,9 +408,9 @@ Module mDraw
 
         ' The window DC is only needed to create a compatible memory DC, so it is released
         ' straight away; all drawing goes into hBitmap.
-        NewformHDC = gr.GetHdc.ToInt32
+        NewformHDC = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-        gr.ReleaseHdc(NewformHDC)
+        W32.ReleaseHdc(NewformHDC)
 
         ' hOldBrush holds the DC's original bitmap. It must be selected back before DeleteDC,
         ' because GDI allows a bitmap in only one DC at a time.
@@ -487,9 +527,9 @@ Module mDraw
         ' Pixels per coordinate unit: each grid cell is tmpGrdpitch pixels wide and spans pitchXY
         ' units, enlarged by tmpBi. Example: 50 / 10 × 2 gives 10 pixels per unit.
         tscaxy = tmpGrdpitch / pitchXY * tmpBi
-        NewformHDC = gr.GetHdc.ToInt32
+        NewformHDC = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-        gr.ReleaseHdc(NewformHDC)
+        W32.ReleaseHdc(NewformHDC)
 
         hOldBrush = SelectObject(hMemoryDC, hBitmap)
         Const WHITENESS As Integer = &HFF0062
@@ -639,9 +679,9 @@ Module mDraw
         gr = pict.CreateGraphics
 
         If Flag0 = True Then
-            Dim NewformHDC As Integer = gr.GetHdc.ToInt32
+            Dim NewformHDC As Integer = W32.GetHdc(gr)
             hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-            gr.ReleaseHdc(NewformHDC)
+            W32.ReleaseHdc(NewformHDC)
             gr.Dispose()
 
             hOldBrush = SelectObject(hMemoryDC, hBitmap)
@@ -783,9 +823,9 @@ Module mDraw
         Dim EH1 As Single
         EH1 = tmpGrdpitch / pitchXY * tmpBi
 
-        NewformHDC2 = gr.GetHdc.ToInt32
+        NewformHDC2 = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC2)
-        gr.ReleaseHdc(NewformHDC2)
+        W32.ReleaseHdc(NewformHDC2)
 
         hOldBrush = SelectObject(hMemoryDC, hBitmap)
         Const WHITENESS As Integer = &HFF0062
@@ -987,9 +1027,9 @@ Module mDraw
         Dim j As Integer
 
         gr = pict.CreateGraphics
-        Dim NewformHDC As Integer = gr.GetHdc.ToInt32
+        Dim NewformHDC As Integer = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-        gr.ReleaseHdc(NewformHDC)
+        W32.ReleaseHdc(NewformHDC)
 
         hOldBrush = SelectObject(hMemoryDC, hBitmap)
 
@@ -1052,9 +1092,9 @@ Module mDraw
         Dim j As Integer
 
         gr = pict.CreateGraphics
-        Dim NewformHDC As Integer = gr.GetHdc.ToInt32
+        Dim NewformHDC As Integer = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-        gr.ReleaseHdc(NewformHDC)
+        W32.ReleaseHdc(NewformHDC)
 
         hOldBrush = SelectObject(hMemoryDC, hBitmap)
         penMode = SetPenStyle(cPenStyle.mm_PS_SOLID, 1, RGB(255, 0, 0))
@@ -1117,10 +1157,10 @@ Module mDraw
         Dim j As Integer
 
         gr = pict.CreateGraphics
-        Dim NewformHDC As Integer = gr.GetHdc.ToInt32
+        Dim NewformHDC As Integer = W32.GetHdc(gr)
 
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC)
-        gr.ReleaseHdc(NewformHDC)
+        W32.ReleaseHdc(NewformHDC)
 
         hOldBrush = SelectObject(hMemoryDC, hBitmap)
         penMode = SetPenStyle(cPenStyle.mm_PS_SOLID, 1, RGB(255, 0, 0))
@@ -2116,10 +2156,10 @@ Module mDraw
         scaY = Y1max / histnum
 
         gr = Pict5.CreateGraphics
-        NewformHDC1 = gr.GetHdc.ToInt32
+        NewformHDC1 = W32.GetHdc(gr)
         NewformHDC = mAPIfunction.CreateCompatibleDC(NewformHDC1)
 
-        gr.ReleaseHdc(NewformHDC1)
+        W32.ReleaseHdc(NewformHDC1)
         gr.Dispose()
 
         hOldBrush = SelectObject(NewformHDC, hBitmap5)
@@ -2367,10 +2407,10 @@ Module mDraw
         scaY = Y1max / histnum
 
         gr = Pict6.CreateGraphics
-        NewformHDC1 = gr.GetHdc.ToInt32
+        NewformHDC1 = W32.GetHdc(gr)
         NewformHDC = mAPIfunction.CreateCompatibleDC(NewformHDC1)
 
-        gr.ReleaseHdc(NewformHDC1)
+        W32.ReleaseHdc(NewformHDC1)
         gr.Dispose()
 
         hOldBrush = SelectObject(NewformHDC, hBitmap6)
@@ -3210,10 +3250,10 @@ Module mDraw
         Dim lfweight As Integer
         Dim EH1, SHEIGHT As Single
 
-        NewformHDC2 = gr.GetHdc.ToInt32
+        NewformHDC2 = W32.GetHdc(gr)
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC2)
 
-        gr.ReleaseHdc(NewformHDC2)
+        W32.ReleaseHdc(NewformHDC2)
         gr.Dispose()
 
         hOldBitmap = SelectObject(hMemoryDC, hBitmap)
@@ -3556,11 +3596,11 @@ Module mDraw
         Dim SHEIGHT, FontSizeY As Single
         Dim X4, Y4 As Single
         Dim s, TextLen, X1, Y1, newhistnum As Integer
-        NewformHDC2 = gr.GetHdc.ToInt32
+        NewformHDC2 = W32.GetHdc(gr)
 
         hMemoryDC = mAPIfunction.CreateCompatibleDC(NewformHDC2)
 
-        gr.ReleaseHdc(NewformHDC2)
+        W32.ReleaseHdc(NewformHDC2)
 
         gr.Dispose()
 

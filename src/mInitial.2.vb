@@ -20,17 +20,29 @@ Partial Module mInitial
     Private Const CSIDL_PERSONAL = &H5   'My Documents    
 
     '****************************** movetoex ******************************
-    Public Declare Function LineTo Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer) As Integer
-    Public Declare Function MoveToEx Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByRef lpPoint As System.Drawing.Point) As Integer
+    Public Function LineTo(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer) As Integer
+        Return W32.LineTo(hdc, x, y)
+    End Function
+    Public Function MoveToEx(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByRef lpPoint As System.Drawing.Point) As Integer
+        Return W32.MoveToEx(hdc, x, y, lpPoint)
+    End Function
     Declare Function SetWindowPos Lib "USER32" (ByVal hWnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
-    Declare Function ExtFloodFill Lib "gdi32" (ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer, ByVal wFillType As Integer) As Integer
+    Function ExtFloodFill(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer, ByVal wFillType As Integer) As Integer
+        Return W32.ExtFloodFill(hdc, x, y, crColor, wFillType)
+    End Function
     Public Declare Function GetSystemMenu Lib "USER32" (ByVal hWnd As Integer, ByVal bRevert As Integer) As Integer
-    Public Declare Function DeleteMenu Lib "USER32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
+    Public Function DeleteMenu(ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
+        Return W32.DeleteMenu(hMenu, nPosition, wFlags)
+    End Function
     Public Const MF_BYCOMMAND As Integer = &H0
     Public Const MF_BYPOSITION As Integer = &H400
 
-    Public Declare Function DrawMenuBar Lib "USER32" (ByVal hWnd As Integer) As Integer
-    Public Declare Function SetWindowRgn Lib "USER32" (ByVal hWnd As Integer, ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
+    Public Function DrawMenuBar(ByVal hWnd As Integer) As Integer
+        Return W32.DrawMenuBar(hWnd)
+    End Function
+    Public Function SetWindowRgn(ByVal hWnd As Integer, ByVal hRgn As Integer, ByVal bRedraw As Boolean) As Integer
+        Return W32.SetWindowRgn(hWnd, hRgn, bRedraw)
+    End Function
 
     Public Const SC_CLOSE As Short = &HF060S
 
@@ -54,7 +66,9 @@ Partial Module mInitial
     ''' Declare passes this String as an ANSI buffer that the function fills, so the caller must
     ''' size it beforehand.
     ''' </summary>
-    Public Declare Function SHGetSpecialFolderPath Lib "shell32" Alias "SHGetSpecialFolderPathA" (ByVal hwndOwner As Integer, ByVal lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Integer) As Integer
+    Public Function SHGetSpecialFolderPath(ByVal hwndOwner As Integer, ByRef lpszPath As String, ByVal nFolder As Integer, ByVal fCreate As Integer) As Integer
+        Return W32.SHGetSpecialFolderPath(hwndOwner, lpszPath, nFolder, fCreate)
+    End Function
     Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
     Public Declare Function GetWindowRect Lib "USER32" (ByVal hWnd As Integer, ByRef lpRect As RECTEx) As Integer
 
@@ -79,7 +93,7 @@ Partial Module mInitial
     Private Sub CopyEvlatiaFile()
         Dim tenc As System.Text.Encoding = System.Text.Encoding.GetEncoding("shift_jis")
         Dim strProgramFilePath As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
-        If strProgramFilePath.Substring(strProgramFilePath.Length - 1, 1) <> m_strPathSeparatorChar Then
+        If Not strProgramFilePath.EndsWith(m_strPathSeparatorChar) Then
             strProgramFilePath = strProgramFilePath & m_strPathSeparatorChar
         End If
 

@@ -209,7 +209,7 @@ Module mPrint
     ''' </summary>
     Private Function GetPrtMargin(ByVal pe As System.Drawing.Printing.PrintPageEventArgs) As PrintMargin
 
-        Dim lngHDC As IntPtr = pe.Graphics.GetHdc
+        Dim lngHDC As IntPtr = W32.GetHdc(pe.Graphics)
         Dim PaperHeight As Integer
         Dim VertRes As Integer
         Dim udPG As PrintMargin
@@ -243,7 +243,7 @@ Module mPrint
         udPG.Right = MTweight - udPG.Left - PaperWidth
         udPG.Bottom = MTheight - udPG.Top - PaperHeight
         ' The HDC must be released before the Graphics object is used again.
-        pe.Graphics.ReleaseHdc(lngHDC)
+        W32.ReleaseHdc(lngHDC)
 
         Return udPG
 
@@ -286,7 +286,7 @@ Module mPrint
             CPrintPointToPixel = hDC.DpiY / 72.0F
             ' m_pHDC is held for the whole page and every helper draws through it. No GDI+ call
             ' may use hDC until it is released.
-            m_pHDC = hDC.GetHdc
+            m_pHDC = W32.GetHdc(hDC)
 
             ' Margins are copied once per page into the Single fields that all helpers read.
             m_sLeft = m_MargineLeft
@@ -306,7 +306,7 @@ Module mPrint
                 ResultPreview(e)
             End If
 
-            hDC.ReleaseHdc(m_pHDC)
+            W32.ReleaseHdc(m_pHDC)
 
             m_pHDC = 0
 
@@ -320,7 +320,7 @@ Module mPrint
             ' never taken or was already released.
             If Not hDC Is Nothing Then
                 If Not m_pHDC = 0 Then
-                    hDC.ReleaseHdc(m_pHDC)
+                    W32.ReleaseHdc(m_pHDC)
                     m_pHDC = 0
                 End If
             End If

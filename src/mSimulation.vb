@@ -202,7 +202,7 @@ Module mSimulation
             ' Between GetHdc and ReleaseHdc, gr itself must not be drawn on. All drawing goes
             ' through memDC.
             gr = NewForm.pict.CreateGraphics()
-            hdc = CInt(gr.GetHdc())
+            hdc = CInt(W32.GetHdc(gr))
             memDC = CreateCompatibleDC(hdc)
             oldBitmap = SelectObject(memDC, NewForm.hBitmap)
             penHandle = SetPenStyle(cPenStyle.mm_PS_SOLID, 1, DarkGreen)
@@ -431,7 +431,7 @@ Module mSimulation
                         DeleteObject(penHandle)
                         SelectObject(memDC, oldBitmap)
                         DeleteDC(memDC)
-                        gr.ReleaseHdc(CType(hdc, IntPtr))
+                        W32.ReleaseHdc(hdc)
                         gr.Dispose()
                         Exit Sub
                     End If
@@ -1503,7 +1503,7 @@ Module mSimulation
             DeleteDC(memDC)
             NewForm.DrawSimu(hdc)
             '############################
-            gr.ReleaseHdc(CType(hdc, IntPtr))
+            W32.ReleaseHdc(hdc)
             gr.Dispose()
             ' The threshold is 5% of Ns, rounded by CInt using banker's rounding. Example: Ns =
             ' 100 gives 5. For Ns <= 10 it rounds to 0, so the notice dialog is always shown.

@@ -427,7 +427,7 @@ Public Class plotform
         Dim IndicateY As Single
         Dim X01 As Integer
 
-        pictDC = e.Graphics.GetHdc
+        pictDC = W32.GetHdc(e.Graphics)
 
             With CType(sender, PictureBox)  ''pict
                 ' When the PictureBox has an Image, such as the capture from MakePlotImage, the
@@ -504,7 +504,7 @@ Public Class plotform
             End Try
 
         End If
-        e.Graphics.ReleaseHdc(pictDC)
+        W32.ReleaseHdc(pictDC)
     End Sub
 
     ' ************************************************************************
@@ -746,6 +746,47 @@ Public Class plotform
         Dim Y As Single = e.Y
 
         FlagpictMove = False
+    End Sub
+    ' ************************************************************************
+    ' *
+    ' * 機能      : マウスムーブイベント
+    ' * 
+    ' * 
+    ' * 備考      : ズーム枠の移動, 計算過程表示の矢印位置の移動
+    ' *  
+    ' ************************************************************************
+    Private Sub pict_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+        Dim X As Single = e.X
+        Dim Y As Single = e.Y
+        Dim I As Integer
+        Dim IndicateX As Single
+
+        If (Flagsimu = True) Then Exit Sub
+        ' While a zoom is being picked the frame follows the mouse. It is the part of the view
+        ' that the zoom by Biratio will fill, centred on the mouse.
+        If FlagLineMove = True Then
+            rectWindow = New Rectangle(CInt(X - LC), CInt(Y - LD), 2 * LC, 2 * LD)
+            pict.Refresh()
+            Exit Sub
+        End If
+        If flg(1) = True Then
+            frmMain.StatusStrip1.Items(2).Text = "( X , Y )=( " & (SmallX + (X + HNewForm - Xorg) / ScaleXY).ToString("####0.000") & " , " & (SmallY + (Yorg - (Y + VNewForm)) / ScaleXY).ToString("####0.000") & " )"
+        End If
+        ' Dragging with the button down moves the monitor's arrow along trajectory IndicateNO.
+        If FlagpictMove = False Or Flag0 = False Then Exit Sub
+        If IsFormShown("monitor") = False Then Exit Sub
+        IndicateX = SmallX + (X + HNewForm - Xorg) / ScaleXY
+        ' I stops at the last point left of the mouse, or at the end point.
+        For I = 0 To IndexNum(IndicateNO) - 1
+            If XXa(IndicateNO, I + 1) > IndicateX Then Exit For
+        Next I
+        If I + 1 = monitorRow Then Exit Sub
+        monitorRow = I + 1
+        pict.Refresh()
+        With monitor.FGrid
+            .Rows(monitorRow - 1).Selected = True
+            .FirstDisplayedScrollingRowIndex = monitorRow - 1
+        End With
     End Sub
     ' ************************************************************************
     ' *
@@ -1164,7 +1205,7 @@ Public Class plotform
         Dim lpBits As Integer
         If hBitmap = 0 Then Exit Sub
         G2 = NewForm.pict.CreateGraphics
-        Dim plotHdc As Integer = G2.GetHdc
+        Dim plotHdc As Integer = W32.GetHdc(G2)
         '' New Bitmapの作成
         bi.Initialize()
         '' With の中では Infoを付与しない   名前空間を考慮
@@ -1204,9 +1245,9 @@ Public Class plotform
         ' The previous capture is disposed before it is replaced.
         DeletePlotImage()
         ''建設に成功 後 PlotImage に渡す
-        PlotImage = Image.FromHbitmap(xCreated)
+        PlotImage = W32.ImageFromHbitmap(xCreated)
         DeleteObject(xCreated)
-        G2.ReleaseHdc(plotHdc)
+        W32.ReleaseHdc(plotHdc)
         ' Setting Image stops pict_Paint from blitting until DeletePlotImage clears it.
         NewForm.pict.Image = PlotImage
     End Sub
@@ -1249,7 +1290,7 @@ Public Class plotform
         If Yheight > 5000 Then Yheight = 5000
 
         G2 = pict.CreateGraphics
-        Dim hScreenDC As Integer = G2.GetHdc
+        Dim hScreenDC As Integer = W32.GetHdc(G2)
         Dim pVoid As Integer = CInt(0) ''CIntはかかせない. Warningが発生
         Do
             '' bitmapの作成
@@ -1282,6 +1323,6 @@ Public Class plotform
         NewFormBitmapHeight = Yheight
         hBitmap = P1  ''ここでCInt P1 はいらない. 
 
-        G2.ReleaseHdc(hScreenDC)
+        W32.ReleaseHdc(hScreenDC)
     End Sub
 End Class

@@ -13,11 +13,11 @@ Partial Public Class slopeshape
     Public FlagNewPara As Boolean
 
     Dim NNP As Integer
-    Dim tmpstrMu() As String
-    Dim tmpstrCL() As String
-    Dim Flagold() As Boolean
-    Public ListSelectedIndex() As Integer
-    Public Combo2() As ComboBox
+    Dim tmpstrMu(49) As String
+    Dim tmpstrCL(49) As String
+    Dim Flagold(2) As Boolean
+    Public ListSelectedIndex(50) As Integer
+    Public Combo2(9) As ComboBox
 
     Friend WithEvents FGrid1 As System.Windows.Forms.DataGridView
     Friend WithEvents Option2 As System.Windows.Forms.RadioButton
@@ -168,6 +168,91 @@ Partial Public Class slopeshape
     End Function
 
     ''' <summary>
+    ''' Checks every parameter row that holds an entry against the ranges the status bar names
+    ''' (FGrid1_CellEnter), and selects the first bad cell. Empty rows are unused sets.
+    ''' </summary>
+    Private Function CheckParameters() As Boolean
+        Dim r, c As Integer
+        Dim wStr As String = ""
+        Dim MinV() As Double = {0, 0.01, 0, 0.01, 0, 0.01, 0, 0.01, 0}
+        Dim MaxV() As Double = {0, 1, 1, 1, 1, 1, 1, 15, 5}
+        With FGrid1
+            For r = 0 To 9
+                wStr = ""
+                For c = 0 To 8
+                    wStr = wStr & .Item(c, r).Value
+                Next
+                If wStr <> "" Then
+                    wStr = ""
+                    If GetLenB(.Item(0, r).Value & "") > 24 Then
+                        c = 0
+                        wStr = "区分名称入力文字数が多すぎます。" + System.Environment.NewLine + "指定の文字数内にしてください。"
+                        Exit For
+                    End If
+                    For c = 1 To 8
+                        If .Item(c, r).Value & "" = "" And (c Mod 2) = 1 Then
+                            wStr = "地形パラメータが入力されていません。"
+                            Exit For
+                        ElseIf Val(.Item(c, r).Value & "") < MinV(c) Or Val(.Item(c, r).Value & "") > MaxV(c) Then
+                            wStr = "入力値が不正です。" & vbCrLf & MinV(c).ToString("0.000") & " ～ " & MaxV(c).ToString("0.000") & " までの数値を入力して下さい。"
+                            Exit For
+                        End If
+                    Next c
+                    If wStr <> "" Then Exit For
+                End If
+            Next r
+            If wStr = "" Then Return True
+            Beep()
+            FlagRow = True
+            .ClearSelection()
+            .Item(c, r).Selected = True
+        End With
+        MessageBox.Show(wStr, "EvlatiaNet", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        flg(1) = Flagold(1)
+        flg(2) = Flagold(2)
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The profile must have at least two points, every row up to the last one must have both X
+    ''' and Y, and X must not go backwards (equal X is a vertical segment). Selects the bad row.
+    ''' </summary>
+    Private Function CheckLandShape(ByVal tempx1() As String, ByVal tempY1() As String) As Boolean
+        Dim i, Lastrow As Integer
+        Dim wStr As String = ""
+        For i = 1 To MaxRow
+            If tempx1(i) <> "" Or tempY1(i) <> "" Then Lastrow = i
+        Next i
+        If Lastrow < 2 Then
+            i = 1
+            wStr = "地形形状データが入力されていません。" & vbCrLf & "2点以上の座標を入力して下さい。"
+        Else
+            For i = 1 To Lastrow
+                If tempx1(i) = "" Or tempY1(i) = "" Then
+                    wStr = "X座標またはY座標が入力されていない行があります。"
+                    Exit For
+                End If
+                If i > 1 AndAlso Val(tempx1(i)) < Val(tempx1(i - 1)) Then
+                    wStr = "X座標が前の点より小さくなっています。" & vbCrLf & "X座標は前の点以上の値を入力して下さい。"
+                    Exit For
+                End If
+            Next i
+        End If
+        If wStr = "" Then Return True
+        Beep()
+        FlagRow = True
+        With FGrid
+            .ClearSelection()
+            .Item(0, i - 1).Selected = True
+            .Item(1, i - 1).Selected = True
+        End With
+        MessageBox.Show(wStr, "EvlatiaNet", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        flg(1) = Flagold(1)
+        flg(2) = Flagold(2)
+        Return False
+    End Function
+
+    ''' <summary>
     ''' Returns False when the final segment of the profile is vertical.
     ''' </summary>
     Private Function CheckLastKoubai(ByVal tempx1() As String, ByVal tempY1() As String) As Boolean
@@ -203,7 +288,7 @@ Partial Public Class slopeshape
     ''' geometry, frame scale, slope angles and per-segment parameters in shared state. A failed
     ''' check exits before any geometry is stored.
     ''' </summary>
-    Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btnOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnOK.Click
 
         Dim i, j, K As Integer
         Dim ix, iy As Single

@@ -11,13 +11,13 @@ Partial Public Class slopeshape
     Private FGridGetFocus As Boolean        ' 入力テーブルがフォーカスを持っているか
     Private FGrid1GetFocus As Boolean       ' 入力テーブルがフォーカスを持っているか
     Private FlagFormShown As Boolean
-    Private DefaultCellStyle, InputLimitCellStyle As DataGridViewCellStyle
+    Private DefaultCellStyle, InputLimitCellStyle As New DataGridViewCellStyle
 
 #Region "地形形状入力テーブルのキーダウンイベント"
     ' **************************************************************
     ' 　機能：地形形状入力テーブルのキーダウンイベント
     ' **************************************************************
-    Private Sub FGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FGrid_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FGrid.KeyDown
         Dim i, sx, sy, ex, ey As Integer
         Dim k, j, index, kk, ek As Integer
         Dim record As String
@@ -221,7 +221,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：形状番号入力テーブルのキーダウンイベント
     ' **************************************************************
-    Private Sub FGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FGrid1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FGrid1.KeyDown
         Dim i, sx, sy, ex, ey As Integer
         Dim k, j, index, kk, n As Integer
         Dim record As String
@@ -390,6 +390,27 @@ Partial Public Class slopeshape
 
 #End Region
 
+#Region "編集用テキストボックスのイベント登録"
+    ' The grid reuses its editing TextBox, so each handler is removed before it is added once.
+    Private Sub FGrid_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles FGrid.EditingControlShowing
+        Dim editBox As DataGridViewTextBoxEditingControl = TryCast(e.Control, DataGridViewTextBoxEditingControl)
+        If editBox Is Nothing Then Exit Sub
+        RemoveHandler editBox.PreviewKeyDown, AddressOf FGridTextBox_PreviewKeyDown
+        RemoveHandler editBox.KeyPress, AddressOf FGridTextBox_KeyPress
+        RemoveHandler editBox.Leave, AddressOf FGridTextBox_Leave
+        AddHandler editBox.PreviewKeyDown, AddressOf FGridTextBox_PreviewKeyDown
+        AddHandler editBox.KeyPress, AddressOf FGridTextBox_KeyPress
+        AddHandler editBox.Leave, AddressOf FGridTextBox_Leave
+    End Sub
+
+    Private Sub FGrid1_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles FGrid1.EditingControlShowing
+        Dim editBox As DataGridViewTextBoxEditingControl = TryCast(e.Control, DataGridViewTextBoxEditingControl)
+        If editBox Is Nothing Then Exit Sub
+        RemoveHandler editBox.KeyPress, AddressOf FGrid1TextBox_KeyPress
+        AddHandler editBox.KeyPress, AddressOf FGrid1TextBox_KeyPress
+    End Sub
+#End Region
+
 #Region "地形形状入力テーブルのプレビューキーダウンイベント"
     ' **************************************************************
     ' 　機能：地形形状入力テーブルのプレビューキーダウンイベント
@@ -506,7 +527,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルEnterイベント
     ' **************************************************************
-    Private Sub FGrid_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FGrid_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid.Enter
         ' During edit mode the editing control holds focus and keeps it. The flag makes Select run
         ' once per focus entry, and LostFocus clears it.
         If FGrid.IsCurrentCellInEditMode Then Exit Sub
@@ -515,7 +536,7 @@ Partial Public Class slopeshape
             FGridGetFocus = True
         End If
     End Sub
-    Private Sub FGrid1_Enter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FGrid1_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid1.Enter
         If FGrid1.IsCurrentCellInEditMode Then Exit Sub
         If Not FGrid1GetFocus Then
             FGrid1.Select()
@@ -528,10 +549,10 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルLostFocusイベント
     ' **************************************************************
-    Private Sub FGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FGrid_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid.LostFocus
         FGridGetFocus = False
     End Sub
-    Private Sub FGrid1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FGrid1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid1.LostFocus
         FGrid1GetFocus = False
     End Sub
 #End Region
@@ -540,7 +561,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルCurrentCellChangedイベント
     ' **************************************************************
-    Private Sub FGrid_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FGrid_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid.CurrentCellChanged
         If Not FlagFormShown Then Exit Sub
     End Sub
 
@@ -550,7 +571,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルCellFormattingイベント
     ' **************************************************************
-    Private Sub FGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub FGrid_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles FGrid.CellFormatting
         If Not FlagFormShown Then Exit Sub
         With CType(sender, DataGridView)
             ' A cell being edited keeps its raw text until editing ends.
@@ -569,7 +590,7 @@ Partial Public Class slopeshape
             If e.Value = "" Then CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = ""
         End If
     End Sub
-    Private Sub FGrid1_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub FGrid1_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles FGrid1.CellFormatting
         If Not FlagFormShown Then Exit Sub
         With CType(sender, DataGridView)
             If .Rows(e.RowIndex).Cells(e.ColumnIndex).IsInEditMode Then Exit Sub
@@ -592,7 +613,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルCellEnterイベント
     ' **************************************************************
-    Private Sub FGrid_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid.CellEnter
         Dim k As Integer
         If Not FlagFormShown Then Exit Sub
         Select Case e.ColumnIndex
@@ -642,7 +663,7 @@ Partial Public Class slopeshape
         End If
         FlagClick = False
     End Sub
-    Private Sub FGrid1_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid1_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid1.CellEnter
         If Not FlagFormShown Then Exit Sub
         Select Case e.ColumnIndex
             Case 0
@@ -671,7 +692,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルCellValidatedイベント
     ' **************************************************************
-    Private Sub FGrid_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub FGrid_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles FGrid.CellValidating
         Dim s1, s2 As String
         With CType(sender, DataGridView)
             If .Item(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
@@ -724,7 +745,7 @@ Partial Public Class slopeshape
         End If
     End Sub
 
-    Private Sub FGrid1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub FGrid1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles FGrid1.CellValidating
         If Not FlagFormShown Then Exit Sub
     End Sub
 
@@ -734,11 +755,11 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：地形形状入力テーブルCellValueChangedイベント
     ' **************************************************************
-    Private Sub FGrid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid.CellValueChanged
         If Not FlagFormShown Then Exit Sub
 
     End Sub
-    Private Sub FGrid1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid1_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid1.CellValueChanged
         If Not FlagFormShown Then Exit Sub
     End Sub
 
@@ -748,7 +769,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：入力テーブルInvalidatedイベント
     ' **************************************************************
-    Private Sub FGrid_Invalidated(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs)
+    Private Sub FGrid_Invalidated(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs) Handles FGrid.Invalidated
         Dim k As Integer
 
         If Not FlagFormShown Then Exit Sub
@@ -774,7 +795,7 @@ Partial Public Class slopeshape
             BtnEnabled(k - 1, False)
         Next k
     End Sub
-    Private Sub FGrid1_Invalidated(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs)
+    Private Sub FGrid1_Invalidated(ByVal sender As Object, ByVal e As System.Windows.Forms.InvalidateEventArgs) Handles FGrid1.Invalidated
         If Not FlagFormShown Then Exit Sub
     End Sub
 #End Region
@@ -783,7 +804,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：グリッド行入力RowEnterイベント
     ' **************************************************************
-    Private Sub FGrid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub FGrid_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles FGrid.RowEnter
         If Not FlagFormShown Then Exit Sub
         ' CurrentRowNo is 1-based.
         CurrentRowNo = e.RowIndex + 1
@@ -795,7 +816,7 @@ Partial Public Class slopeshape
     ' **************************************************************
     ' 　機能：選択行用MouseDownイベント
     ' **************************************************************
-    Private Sub FGrid_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FGrid_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FGrid.MouseDown
         Dim S As System.Windows.Forms.MouseButtons
         S = e.Button
         ' Any click on the grid closes the list box.
@@ -812,7 +833,7 @@ Partial Public Class slopeshape
     End Sub
 #End Region
 
-    Private Sub BackPanel_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub BackPanel_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles BackPanel.MouseDown
         ListBox1.Visible = False
 
     End Sub

@@ -11,6 +11,10 @@ Partial Public Class slopeshape
 	Public currentTop As Integer
 	Public currentLeft As Integer
 	
+	'スロープ表示の座標変換（pict_Paint で設定）
+	Private SlopeXmin, SlopeYmin, SlopeScale As Single
+	Private Const SlopeMargin As Integer = 30
+	
 	'パラメータリストの選択インデックス
 	
     Friend WithEvents BackPanel As System.Windows.Forms.Panel
@@ -21,7 +25,7 @@ Partial Public Class slopeshape
     '--------------------------------------------------------------------------
     '形状データ保存メニュー
     '--------------------------------------------------------------------------
-    Private Sub 形状データ保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 形状データ保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 形状データ保存.Click
         Dim i As Integer
         Dim tmpstrPara As String
         Dim tmpstrP(8) As String
@@ -150,11 +154,39 @@ Partial Public Class slopeshape
         Next
     End Sub
 
-    Private Sub 形状データ読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        frmDataRead.ShowDialog()
+    Private Sub 形状データ読込_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 形状データ読込.Click
+        If frmDataRead.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        ' As after a paste: coefficient cells editable up to the last point, buttons, colours.
+        Dim i As Integer
+        With FGrid
+            InputRow = 1
+            For i = 1 To MaxRow
+                If .Item(0, i - 1).Value <> "" Or .Item(1, i - 1).Value <> "" Then
+                    InputRow = i
+                End If
+            Next i
+            For i = 1 To InputRow
+                .Item(2, i - 1).ReadOnly = False
+                .Item(2, i - 1).Style = DefaultCellStyle
+            Next i
+            For i = InputRow To MaxRow
+                .Item(2, i - 1).ReadOnly = True
+                .Item(2, i - 1).Style = InputLimitCellStyle
+            Next i
+        End With
+        For i = 1 To InputRow - 1
+            BtnEnabled(i - 1, True)
+        Next i
+        For i = InputRow To 50
+            BtnEnabled(i - 1, False)
+        Next i
+        Call SlopeColorSetting()
+        pict.Refresh()
+        FlagNewShape = True
+        FlagNewPara = True
     End Sub
 
-    Private Sub Option1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Option1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option1.CheckedChanged
         ' Skipped until the form is shown and FlagOption is set, so setting the buttons during
         ' load swaps nothing.
         If FlagFormShown = False Then Exit Sub
@@ -176,7 +208,7 @@ Partial Public Class slopeshape
             換算式編集.Enabled = False
         End If
     End Sub
-    Private Sub Option2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Option2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Option2.CheckedChanged
         If FlagFormShown = False Then Exit Sub
         If FlagOption = False Then Exit Sub
         If CType(sender, RadioButton).Checked Then
@@ -194,7 +226,7 @@ Partial Public Class slopeshape
     End Sub
 
 #Region "コピー・カット・ペースト"
-    Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
         System.Windows.Forms.Application.DoEvents()
         Try
             ' GetClipboardContent returns Nothing when no cell is selected; the resulting error
@@ -205,7 +237,7 @@ Partial Public Class slopeshape
         End Try
     End Sub
 
-    Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuCut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCut.Click
         System.Windows.Forms.Application.DoEvents()
         Try
             Clipboard.SetText(FGrid.GetClipboardContent.GetData(DataFormats.Text))
@@ -248,7 +280,7 @@ Partial Public Class slopeshape
         End Try
     End Sub
 
-    Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuPaste_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPaste.Click
         System.Windows.Forms.Application.DoEvents()
         If My.Computer.Clipboard.ContainsText Then
             Dim strBuff As String = My.Computer.Clipboard.GetText()
@@ -463,11 +495,11 @@ Partial Public Class slopeshape
     End Sub
 #End Region
 
-    Private Sub 換算式編集_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 換算式編集_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 換算式編集.Click
         frmFormulaSet.ShowDialog()
     End Sub
 
-    Private Sub 規定値として保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 規定値として保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 規定値として保存.Click
         Dim mes As String = "現在のパラメータを規定値として保存します。よろしいですか。"
         Dim result As DialogResult = MessageBox.Show(mes, "EvlatiaNet", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
         If result = Windows.Forms.DialogResult.No Then
@@ -495,7 +527,7 @@ Partial Public Class slopeshape
         FileClose(fn)
     End Sub
 
-    Private Sub btnDataDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDataDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDataDelete.Click
         Dim mes As String = "現在の形状データをすべて消去します。よろしいですか。"
         Dim result As DialogResult = MessageBox.Show(mes, "EvlatiaNet", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
         If result = Windows.Forms.DialogResult.No Then
@@ -526,7 +558,7 @@ Partial Public Class slopeshape
 
     End Sub
 
-    Private Sub btnDeletePara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeletePara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeletePara.Click
         Dim mes As String = "現在の設定パラメータをすべて消去します。よろしいですか。"
         Dim result As DialogResult = MessageBox.Show(mes, "EvlatiaNet", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
         If result = Windows.Forms.DialogResult.No Then
@@ -567,14 +599,14 @@ Partial Public Class slopeshape
 
     End Sub
 
-    Private Sub ListBox1_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListBox1_VisibleChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.VisibleChanged
         'ダイアログが非表示状態になった時、グリッドビューにフォーカスを移す。
         If CType(sender, ListBox).Visible = False Then
             FGrid.Select()
         End If
     End Sub
 
-    Private Sub FGrid_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub FGrid_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles FGrid.MouseMove
         Dim dgv As DataGridView = DirectCast(sender, DataGridView)
         ' Static keeps the last row across calls so its tooltip can be cleared when the pointer
         ' moves on.
@@ -614,20 +646,216 @@ Partial Public Class slopeshape
     End Sub
 
 #Region "スロープ表示"
-    Private Sub HScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub HScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HScroll1.ValueChanged
         ' The panel moves left by the scroll value from its starting position, for example
         ' currentLeft 10 and value 120 give Left -110.
         BackPanel.Left = currentLeft - HScroll1.Value
         Hslope = HScroll1.Value
     End Sub
 
-    Private Sub VScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub VScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VScroll1.ValueChanged
         ' The vertical offset follows the same rule as the horizontal one, and Vslope keeps the
         ' value in step with the bar.
         BackPanel.Top = currentTop - VScroll1.Value
         Vslope = VScroll1.Value
 
     End Sub
+
+    ''' <summary>
+    ''' Draws the profile of the grid rows that have both X and Y, in the segment colours, over a
+    ''' grid, scaled to fit pict (pict itself is enlarged by SizeRate).
+    ''' </summary>
+    Private Sub pict_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles pict.Paint
+        Dim i, n As Integer
+        Dim xmin, xmax, ymin, ymax, pitch, v As Single
+        Dim g As Graphics = e.Graphics
+        SlopeScale = 0
+        xmin = Single.MaxValue : ymin = Single.MaxValue : xmax = Single.MinValue : ymax = Single.MinValue
+        For i = 0 To MaxRow - 1
+            If IsSlopePoint(i) Then
+                n = n + 1
+                xmin = Math.Min(xmin, CSng(Val(FGrid.Item(0, i).Value))) : xmax = Math.Max(xmax, CSng(Val(FGrid.Item(0, i).Value)))
+                ymin = Math.Min(ymin, CSng(Val(FGrid.Item(1, i).Value))) : ymax = Math.Max(ymax, CSng(Val(FGrid.Item(1, i).Value)))
+            End If
+        Next
+        If n < 2 Then Exit Sub
+        ' 目盛間隔は 1, 2, 5 × 10^n で、長い方の辺が 4～10 目盛になるもの
+        v = Math.Max(Math.Max(xmax - xmin, ymax - ymin), 0.001)
+        pitch = CSng(10 ^ Int(Math.Log10(v / 4)))
+        If v / pitch > 20 Then
+            pitch = pitch * 5
+        ElseIf v / pitch > 8 Then
+            pitch = pitch * 2
+        End If
+        xmin = Int(xmin / pitch) * pitch : xmax = -Int(-xmax / pitch) * pitch
+        ymin = Int(ymin / pitch) * pitch : ymax = -Int(-ymax / pitch) * pitch
+        If xmax = xmin Then xmax = xmin + pitch
+        If ymax = ymin Then ymax = ymin + pitch
+        SlopeXmin = xmin
+        SlopeYmin = ymin
+        SlopeScale = Math.Min((pict.ClientSize.Width - 2 * SlopeMargin) / (xmax - xmin), (pict.ClientSize.Height - 2 * SlopeMargin) / (ymax - ymin))
+        If SlopeScale <= 0 Then Exit Sub
+
+        Using GridPen As New Pen(ToColor(GridColor)), fnt As New Font("ＭＳ Ｐゴシック", 8)
+            For v = xmin To xmax + pitch / 2 Step pitch
+                g.DrawLine(GridPen, SlopeMargin + (v - xmin) * SlopeScale, pict.ClientSize.Height - SlopeMargin, SlopeMargin + (v - xmin) * SlopeScale, pict.ClientSize.Height - SlopeMargin - (ymax - ymin) * SlopeScale)
+                g.DrawString(v.ToString(), fnt, Brushes.Black, SlopeMargin + (v - xmin) * SlopeScale - 6, pict.ClientSize.Height - SlopeMargin + 3)
+            Next
+            For v = ymin To ymax + pitch / 2 Step pitch
+                g.DrawLine(GridPen, SlopeMargin, pict.ClientSize.Height - SlopeMargin - (v - ymin) * SlopeScale, SlopeMargin + (xmax - xmin) * SlopeScale, pict.ClientSize.Height - SlopeMargin - (v - ymin) * SlopeScale)
+                g.DrawString(v.ToString(), fnt, Brushes.Black, 2, pict.ClientSize.Height - SlopeMargin - (v - ymin) * SlopeScale - 6)
+            Next
+        End Using
+        ' 区間 i（行 i～i+1）の色は SlopeColor(i + 1)
+        For i = 0 To MaxRow - 2
+            If IsSlopePoint(i) And IsSlopePoint(i + 1) Then
+                Using SlopePen As New Pen(ToColor(SlopeColor(i + 1)), 2)
+                    g.DrawLine(SlopePen, SlopePoint(i), SlopePoint(i + 1))
+                End Using
+            End If
+        Next
+    End Sub
+
+    Private Function IsSlopePoint(ByVal Row As Integer) As Boolean
+        Return FGrid.Item(0, Row).Value & "" <> "" And FGrid.Item(1, Row).Value & "" <> ""
+    End Function
+
+    Private Function SlopePoint(ByVal Row As Integer) As PointF
+        Return New PointF(SlopeMargin + (CSng(Val(FGrid.Item(0, Row).Value)) - SlopeXmin) * SlopeScale, _
+                          pict.ClientSize.Height - SlopeMargin - (CSng(Val(FGrid.Item(1, Row).Value)) - SlopeYmin) * SlopeScale)
+    End Function
+
+    ''' <summary>
+    ''' Marks the segment of the current row (CurrentRowNo, 1-based) in red over the drawn profile.
+    ''' </summary>
+    Private Sub 斜面部分強調表示()
+        Dim i As Integer = CurrentRowNo - 1
+        If SlopeScale <= 0 Or i < 0 Or i >= MaxRow - 1 Then Exit Sub
+        If Not (IsSlopePoint(i) And IsSlopePoint(i + 1)) Then Exit Sub
+        Using g As Graphics = pict.CreateGraphics, RedPen As New Pen(Color.Red, 4)
+            g.DrawLine(RedPen, SlopePoint(i), SlopePoint(i + 1))
+        End Using
+    End Sub
+
+    Private Sub btnBig_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBig.Click
+        If SizeRate >= 8 Then Exit Sub
+        SizeRate = SizeRate * 2
+        Call PictZoom()
+    End Sub
+
+    Private Sub btnSmall_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSmall.Click
+        If SizeRate <= 1 Then Exit Sub
+        SizeRate = SizeRate / 2
+        Call PictZoom()
+    End Sub
+
+    Private Sub btnReset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReset.Click
+        SizeRate = 1.0#
+        OrgPictWidth = PanelConfirm.ClientSize.Width
+        OrgPictHeight = PanelConfirm.ClientSize.Height
+        Call PictZoom()
+    End Sub
+
+    ''' <summary>
+    ''' pict becomes SizeRate times its base size; HScroll2/VScroll2 move it inside PanelConfirm,
+    ''' keeping the centre of the view.
+    ''' </summary>
+    Private Sub PictZoom()
+        Dim w As Integer = PanelConfirm.ClientSize.Width - VScroll2.Width
+        Dim h As Integer = PanelConfirm.ClientSize.Height - HScroll2.Height
+        Dim cx As Double = (HScroll2.Value + w / 2) / pict.Width
+        Dim cy As Double = (VScroll2.Value + h / 2) / pict.Height
+        pict.SetBounds(0, 0, CInt(OrgPictWidth * SizeRate), CInt(OrgPictHeight * SizeRate))
+        HScroll2.Visible = SizeRate > 1
+        VScroll2.Visible = SizeRate > 1
+        HScroll2.SetBounds(0, h, w, HScroll2.Height)
+        VScroll2.SetBounds(w, 0, VScroll2.Width, h)
+        HScroll2.Value = 0
+        VScroll2.Value = 0
+        If SizeRate > 1 Then
+            HScroll2.LargeChange = w : HScroll2.SmallChange = 20 : HScroll2.Maximum = pict.Width - 1
+            VScroll2.LargeChange = h : VScroll2.SmallChange = 20 : VScroll2.Maximum = pict.Height - 1
+            HScroll2.Value = CInt(Math.Max(0, Math.Min(pict.Width - w, cx * pict.Width - w / 2)))
+            VScroll2.Value = CInt(Math.Max(0, Math.Min(pict.Height - h, cy * pict.Height - h / 2)))
+            HScroll2.BringToFront()
+            VScroll2.BringToFront()
+        End If
+        pict.Refresh()
+    End Sub
+
+    Private Sub HScroll2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HScroll2.ValueChanged
+        pict.Left = -HScroll2.Value
+    End Sub
+
+    Private Sub VScroll2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VScroll2.ValueChanged
+        pict.Top = -VScroll2.Value
+    End Sub
 #End Region
+
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+        DoOpacity(Me)
+        flg(1) = Flagold(1)
+        flg(2) = Flagold(2)
+        m_ReturnDialog = DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the window place for the next Load and for Option.ini, and removes the handlers that
+    ''' Load and SetComboBox added.
+    ''' </summary>
+    Private Sub slopeshape_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Dim rc As Rectangle = Me.Bounds
+        If WindowState <> FormWindowState.Normal Then rc = RestoreBounds
+        m_slopeshapeLeft = rc.Left
+        m_slopeshapeTop = rc.Top
+        m_slopeshapeWidth = rc.Width
+        m_slopeshapeHeight = rc.Height
+        If WindowState = FormWindowState.Minimized Then
+            m_slopeshapeWindowState = FormWindowState.Normal
+        Else
+            m_slopeshapeWindowState = WindowState
+        End If
+        DoOpacity(Me)
+        RemoveHandler Microsoft.Win32.SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_UserPreferencesChanged
+        Call ControlHandlerDispose()
+    End Sub
+
+    ''' <summary>
+    ''' Reads Evlatia.ini, written by 規定値として保存, back into the parameter grid and colours.
+    ''' </summary>
+    Private Sub 規定値に戻す_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 規定値に戻す.Click
+        Dim mes As String = "パラメータを規定値に戻します。よろしいですか。"
+        Dim result As DialogResult = MessageBox.Show(mes, "EvlatiaNet", MessageBoxButtons.YesNo, MessageBoxIcon.Information)
+        If result = Windows.Forms.DialogResult.No Then
+            Exit Sub
+        End If
+
+        Dim filename As String = GetSettingFileFolderPath()
+        If Not filename.Substring(filename.Length - 1, 1) = m_strPathSeparatorChar Then
+            filename = filename & m_strPathSeparatorChar
+        End If
+        filename = filename & "Evlatia.ini"
+        Dim fn As Integer = FreeFile()
+        Dim i, j, tmpPara As Integer
+        Dim strData As String = ""
+        Try
+            FileOpen(fn, filename, OpenMode.Input)
+            For i = 0 To 9
+                For j = 0 To 8
+                    Input(fn, strData)
+                    FGrid1.Item(j, i).Value = strData
+                Next
+                Input(fn, tmpPara)
+                Combo2(i).SelectedIndex = tmpPara - 1
+            Next
+            FileClose(fn)
+        Catch ex As Exception
+            FileClose(fn)
+            MessageBox.Show(ex.Message, "EvlatiaNet", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        End Try
+        FGrid1.Refresh()
+        If flg(2) Then FlagNewPara = True
+    End Sub
 
 End Class

@@ -6,6 +6,20 @@ Imports Microsoft.VisualBasic
 Partial Public Class slopeshape
     Inherits System.Windows.Forms.Form
 
+    Private Btn1(29) As Button                  ' 区分選択ボタン（FGrid列3）
+    Private OrgWidth, OrgHeight As Integer      ' デザイン時のフォームサイズ
+    Private OrgPictWidth, OrgPictHeight As Integer
+    Private FlagslopeshapeOnceLoad As Boolean
+    Private FlagDrawLine As Boolean
+    Private FlagScroll As Boolean
+    Private StepNum As Integer                  ' 段数
+    Private SizeRate As Double                  ' pict 表示倍率
+    Private TopRowIndex As Integer              ' Btn1(0) に対応する行
+    Private m_RowHeight As Integer
+    Private rectBtn, rectCombo As Rectangle
+    Private Icy(9) As Integer                   ' 各 Combo2 の Top
+    Private InputLimitColor As Color = System.Drawing.SystemColors.Control
+
 #Region "スロープシェイプ入力/変更時に必要な処理"
 
     ''' <summary>
@@ -14,7 +28,7 @@ Partial Public Class slopeshape
     ''' slopeshape_Shown.
     ''' </summary>
     Private Sub slopeshape_Load(ByVal sender As System.Object, _
-                     ByVal e As System.EventArgs)
+                     ByVal e As System.EventArgs) Handles Me.Load
         Me.Opacity = 100.0
         BackPanel.Visible = False
 
@@ -276,7 +290,7 @@ Partial Public Class slopeshape
     ''' Skipped while FlagResize is set (during Load and Shown) and while minimized. Before Shown,
     ''' no relayout happens at all.
     ''' </summary>
-    Private Sub slopeshape_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub slopeshape_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
 
         If FlagResize = True Then
             '特定の場合はリサイズ文を実行しない
@@ -297,7 +311,7 @@ Partial Public Class slopeshape
         End If
     End Sub
 
-    Private Sub slopeshape_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub slopeshape_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         btnReset.PerformClick()
         pict.Refresh()
     End Sub
@@ -306,7 +320,7 @@ Partial Public Class slopeshape
     ''' The designer size is enforced as a floor, and the final size is stored so the next Load
     ''' restores it.
     ''' </summary>
-    Private Sub slopeshape_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub slopeshape_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         If Width < OrgWidth Then Width = OrgWidth
         If Height < OrgHeight Then Height = OrgHeight
 
@@ -325,7 +339,7 @@ Partial Public Class slopeshape
     ''' FlagResize is held True from the reset through the grid setup, so size changes made here do
     ''' not re-enter slopeshape_Resize.
     ''' </summary>
-    Private Sub slopeshape_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub slopeshape_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         FlagFormShown = True
         BackPanel.Visible = True
         BackPanel.Refresh()
@@ -518,6 +532,11 @@ Partial Public Class slopeshape
         Combo2(7) = Combo27
         Combo2(8) = Combo28
         Combo2(9) = Combo29
+
+        ' 線色 ss(1..10)：下の Combo2 の項目順
+        ss(1) = RGB(0, 0, 0) : ss(2) = RGB(0, 0, 255) : ss(3) = RGB(255, 105, 180) : ss(4) = RGB(0, 160, 0)
+        ss(5) = RGB(255, 140, 0) : ss(6) = RGB(128, 0, 128) : ss(7) = RGB(139, 69, 19) : ss(8) = RGB(0, 191, 255)
+        ss(9) = RGB(124, 205, 0) : ss(10) = RGB(85, 107, 47)
 
         For i As Integer = 0 To 9
             With Combo2(i)
@@ -928,6 +947,103 @@ Partial Public Class slopeshape
             End If
         End If
     End Sub
+
+    ''' <summary>
+    ''' Row button: opens the list of parameter sets (FGrid1 column 0) under the button. The
+    ''' list's Tag keeps the grid row.
+    ''' </summary>
+    Private Sub Btn1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Dim i As Integer
+        Dim btn As Button = CType(sender, Button)
+        With ListBox1
+            .Items.Clear()
+            For i = 0 To 9
+                .Items.Add(FGrid1.Item(0, i).Value & "")
+            Next
+            .Tag = TopRowIndex + CInt(btn.Tag)
+            .Left = FGrid.Left + rectBtn.Left
+            .Top = btn.Top + btn.Height
+            If .Top + .Height > Panel1.ClientSize.Height Then .Top = btn.Top - .Height
+            .Visible = True
+            .BringToFront()
+            .Focus()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' A set picked in the list becomes the category of the row, and the slope colours follow.
+    ''' </summary>
+    Private Sub ListBox1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.Click
+        Dim Row As Integer = CInt(ListBox1.Tag)
+        If ListBox1.SelectedIndex < 0 Then Exit Sub
+        ListSelectedIndex(Row + 1) = ListBox1.SelectedIndex
+        FGrid.Item(3, Row).Value = ListBox1.SelectedItem
+        ListBox1.Visible = False
+        Call SlopeColorSetting()
+        pict.Refresh()
+        If flg(2) Then FlagNewPara = True
+    End Sub
+
+    ''' <summary>
+    ''' The rows shown change when the grid scrolls, so the buttons follow the first shown row.
+    ''' </summary>
+    Private Sub FGrid_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles FGrid.Scroll
+        TopRowIndex = FGrid.FirstDisplayedScrollingRowIndex
+        ListBox1.Visible = False
+        For i As Integer = 0 To GetUbound(Btn1, 0)
+            Btn1(i).Visible = True
+        Next
+        FGrid.Invalidate()
+    End Sub
+
+    ''' <summary>
+    ''' Segment colours: a row without category takes the colour above it; otherwise the line
+    ''' colour of its parameter set (ss is 1-based in Combo2 order).
+    ''' </summary>
+    Private Sub SlopeColorSetting()
+        For i As Integer = 0 To 48
+            If FGrid.Item(3, i).Value = "" Then
+                SlopeColor(i + 1) = SlopeColor(i)
+            Else
+                SlopeColor(i + 1) = ss(Combo2(ListSelectedIndex(i + 1)).SelectedIndex + 1)
+            End If
+        Next
+        SlopeColor(50) = SlopeColor(49)
+    End Sub
+
+    Private Sub Combo2_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        ' Set in code (FGrid1_KeyDown, loading) while FlagImageComboClick is False.
+        If Not FlagImageComboClick Then Exit Sub
+        Call SlopeColorSetting()
+        pict.Refresh()
+        If flg(2) Then FlagNewPara = True
+    End Sub
+
+    ''' <summary>
+    ''' Draws a colour swatch and the colour name of the item.
+    ''' </summary>
+    Private Sub Combo2_DrawItem(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
+        If e.Index < 0 Then Exit Sub
+        e.DrawBackground()
+        Using br As New SolidBrush(ToColor(ss(e.Index + 1))), brText As New SolidBrush(e.ForeColor)
+            e.Graphics.FillRectangle(br, e.Bounds.Left + 2, e.Bounds.Top + 2, 24, e.Bounds.Height - 4)
+            e.Graphics.DrawRectangle(Pens.Gray, e.Bounds.Left + 2, e.Bounds.Top + 2, 24, e.Bounds.Height - 4)
+            e.Graphics.DrawString(CType(sender, ComboBox).Items(e.Index), e.Font, brText, e.Bounds.Left + 30, e.Bounds.Top + 2)
+        End Using
+        e.DrawFocusRectangle()
+    End Sub
+
+    ''' <summary>
+    ''' The remembered place is usable when its caption lies on a screen and it was not minimized.
+    ''' </summary>
+    Private Function IsLocationValid(ByVal iLeft As Integer, ByVal iTop As Integer, ByVal iWidth As Integer, _
+                                     ByVal iHeight As Integer, ByVal iState As FormWindowState) As Boolean
+        If iState = FormWindowState.Minimized Then Return False
+        For Each scr As Screen In Screen.AllScreens
+            If scr.WorkingArea.IntersectsWith(New Rectangle(iLeft, iTop, iWidth, SystemInformation.CaptionHeight)) Then Return True
+        Next
+        Return False
+    End Function
 
 #End Region
 

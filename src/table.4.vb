@@ -206,7 +206,7 @@ Partial Public Class table
         bmi = New BITMAPINFO
         MainGrph = pict3.CreateGraphics()
         Dim lpBits As Integer
-        Dim m_hDC As Integer = MainGrph.GetHdc()
+        Dim m_hDC As Integer = W32.GetHdc(MainGrph)
 
         bmi.Initialize()
 
@@ -228,7 +228,7 @@ Partial Public Class table
         ' nothing to delete.
         tmphBitmap = CreateDIBSection(m_hDC, bmi, 0, lpBits, 0, 0)
         ' メモリＤＣの開放
-        MainGrph.ReleaseHdc(m_hDC)
+        W32.ReleaseHdc(m_hDC)
 
         Return tmphBitmap
     End Function

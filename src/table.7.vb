@@ -659,7 +659,7 @@ Partial Public Class table
         Dim hPreviousBitmap As Integer
 
         'ウィンドウデバイスコンテキストを取得
-        Dim hDC As Integer = e.Graphics.GetHdc()
+        Dim hDC As Integer = W32.GetHdc(e.Graphics)
 
         ' 描画コンテキストを作成
         hPaintDC = CreateCompatibleDC(hDC)
@@ -675,7 +675,7 @@ Partial Public Class table
         DeleteDC(hPaintDC)
 
         ' 描画DCを解放
-        e.Graphics.ReleaseHdc(hDC)
+        W32.ReleaseHdc(hDC)
     End Sub
 
 
@@ -690,7 +690,7 @@ Partial Public Class table
         Dim hPreviousBitmap As Integer
 
         'ウィンドウデバイスコンテキストを取得
-        Dim hDC As Integer = e.Graphics.GetHdc()
+        Dim hDC As Integer = W32.GetHdc(e.Graphics)
 
         ' 描画コンテキストを作成
         hPaintDC = CreateCompatibleDC(hDC)
@@ -706,7 +706,7 @@ Partial Public Class table
         DeleteDC(hPaintDC)
 
         ' 描画DCを解放
-        e.Graphics.ReleaseHdc(hDC)
+        W32.ReleaseHdc(hDC)
     End Sub
 
     ''' <summary>
@@ -720,7 +720,7 @@ Partial Public Class table
         Dim hPreviousBitmap As Integer
 
         'ウィンドウデバイスコンテキストを取得
-        Dim hDC As Integer = e.Graphics.GetHdc()
+        Dim hDC As Integer = W32.GetHdc(e.Graphics)
 
         ' 描画コンテキストを作成
         hPaintDC = CreateCompatibleDC(hDC)
@@ -736,7 +736,7 @@ Partial Public Class table
         DeleteDC(hPaintDC)
 
         ' 描画DCを解放
-        e.Graphics.ReleaseHdc(hDC)
+        W32.ReleaseHdc(hDC)
     End Sub
 
     ''' <summary>
@@ -750,7 +750,7 @@ Partial Public Class table
         Dim hPreviousBitmap As Integer
 
         'ウィンドウデバイスコンテキストを取得
-        Dim hDC As Integer = e.Graphics.GetHdc()
+        Dim hDC As Integer = W32.GetHdc(e.Graphics)
 
         ' 描画コンテキストを作成
         hPaintDC = CreateCompatibleDC(hDC)
@@ -766,7 +766,7 @@ Partial Public Class table
         DeleteDC(hPaintDC)
 
         ' 描画DCを解放
-        e.Graphics.ReleaseHdc(hDC)
+        W32.ReleaseHdc(hDC)
     End Sub
 
     ''' <summary>
@@ -780,7 +780,7 @@ Partial Public Class table
         Dim hPreviousBitmap As Integer
 
         'ウィンドウデバイスコンテキストを取得
-        Dim hDC As Integer = e.Graphics.GetHdc()
+        Dim hDC As Integer = W32.GetHdc(e.Graphics)
 
         ' 描画コンテキストを作成
         hPaintDC = CreateCompatibleDC(hDC)
@@ -796,7 +796,7 @@ Partial Public Class table
         DeleteDC(hPaintDC)
 
         ' 描画DCを解放
-        e.Graphics.ReleaseHdc(hDC)
+        W32.ReleaseHdc(hDC)
     End Sub
 
 #End Region

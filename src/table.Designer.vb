@@ -1,6 +1,983 @@
 Partial Class table
     Inherits System.Windows.Forms.Form
 #Region "Windows フォーム デザイナで生成されたコード "
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.BackPanel = New System.Windows.Forms.Panel()
+        Me.SSTab1 = New System.Windows.Forms.TabControl()
+        Me.TabPage1 = New System.Windows.Forms.TabPage()
+        Me.Label32 = New System.Windows.Forms.Label()
+        Me.Label24 = New System.Windows.Forms.Label()
+        Me.ファイル保存 = New System.Windows.Forms.Button()
+        Me.Label100 = New System.Windows.Forms.Label()
+        Me.pict3 = New System.Windows.Forms.PictureBox()
+        Me.FGrid = New System.Windows.Forms.DataGridView()
+        Me.TabPage2 = New System.Windows.Forms.TabPage()
+        Me.TabPage3 = New System.Windows.Forms.TabPage()
+        Me.TabPage4 = New System.Windows.Forms.TabPage()
+        Me.TabPage5 = New System.Windows.Forms.TabPage()
+        Me.Picture3 = New System.Windows.Forms.Panel()
+        Me.Pic1 = New System.Windows.Forms.PictureBox()
+        Me.Label110 = New System.Windows.Forms.Label()
+        Me.Picture20 = New System.Windows.Forms.Panel()
+        Me.Label101 = New System.Windows.Forms.Label()
+        Me.Label102 = New System.Windows.Forms.Label()
+        Me.Pic2 = New System.Windows.Forms.PictureBox()
+        Me.Label103 = New System.Windows.Forms.Label()
+        Me.Pic3 = New System.Windows.Forms.PictureBox()
+        Me.Pic5 = New System.Windows.Forms.PictureBox()
+        Me.Label104 = New System.Windows.Forms.Label()
+        Me.Pic6 = New System.Windows.Forms.PictureBox()
+        Me.VScroll2 = New System.Windows.Forms.VScrollBar()
+        Me.Frm20 = New System.Windows.Forms.GroupBox()
+        Me.Line3 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.Line4 = New System.Windows.Forms.Label()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.Line5 = New System.Windows.Forms.Label()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.Line6 = New System.Windows.Forms.Label()
+        Me.Label16 = New System.Windows.Forms.Label()
+        Me.Line7 = New System.Windows.Forms.Label()
+        Me.Label18 = New System.Windows.Forms.Label()
+        Me.Frame10 = New System.Windows.Forms.GroupBox()
+        Me.Option31 = New System.Windows.Forms.RadioButton()
+        Me.Option32 = New System.Windows.Forms.RadioButton()
+        Me.Option33 = New System.Windows.Forms.RadioButton()
+        Me.Option30 = New System.Windows.Forms.RadioButton()
+        Me.Frame11 = New System.Windows.Forms.GroupBox()
+        Me.Option40 = New System.Windows.Forms.RadioButton()
+        Me.Option43 = New System.Windows.Forms.RadioButton()
+        Me.Option42 = New System.Windows.Forms.RadioButton()
+        Me.Option41 = New System.Windows.Forms.RadioButton()
+        Me.Frm21 = New System.Windows.Forms.GroupBox()
+        Me.Label33 = New System.Windows.Forms.Label()
+        Me.Line19 = New System.Windows.Forms.Label()
+        Me.Label34 = New System.Windows.Forms.Label()
+        Me.Line20 = New System.Windows.Forms.Label()
+        Me.Label35 = New System.Windows.Forms.Label()
+        Me.Line21 = New System.Windows.Forms.Label()
+        Me.Label36 = New System.Windows.Forms.Label()
+        Me.Line22 = New System.Windows.Forms.Label()
+        Me.Label37 = New System.Windows.Forms.Label()
+        Me.Line23 = New System.Windows.Forms.Label()
+        Me.Frame12 = New System.Windows.Forms.GroupBox()
+        Me.Option50 = New System.Windows.Forms.RadioButton()
+        Me.Option53 = New System.Windows.Forms.RadioButton()
+        Me.Option52 = New System.Windows.Forms.RadioButton()
+        Me.Option51 = New System.Windows.Forms.RadioButton()
+        Me.Frm22 = New System.Windows.Forms.GroupBox()
+        Me.Label19 = New System.Windows.Forms.Label()
+        Me.Line8 = New System.Windows.Forms.Label()
+        Me.Label21 = New System.Windows.Forms.Label()
+        Me.Line9 = New System.Windows.Forms.Label()
+        Me.Label22 = New System.Windows.Forms.Label()
+        Me.Line11 = New System.Windows.Forms.Label()
+        Me.Label23 = New System.Windows.Forms.Label()
+        Me.Line12 = New System.Windows.Forms.Label()
+        Me.Label26 = New System.Windows.Forms.Label()
+        Me.Line13 = New System.Windows.Forms.Label()
+        Me.VScroll3 = New System.Windows.Forms.VScrollBar()
+        Me.Label617 = New System.Windows.Forms.Label()
+        Me.Label1022 = New System.Windows.Forms.Label()
+        Me.ShapeContainer1 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
+        Me.Shape30 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.Line103 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Line102 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Line101 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Label64 = New System.Windows.Forms.Label()
+        Me.Label65 = New System.Windows.Forms.Label()
+        Me.Label66 = New System.Windows.Forms.Label()
+        Me.Label70 = New System.Windows.Forms.Label()
+        Me.Label71 = New System.Windows.Forms.Label()
+        Me.Label72 = New System.Windows.Forms.Label()
+        Me.Label619 = New System.Windows.Forms.Label()
+        Me.Label618 = New System.Windows.Forms.Label()
+        Me.LineShape7 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape6 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape5 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape4 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape3 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape2 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape1 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Shape32 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.Label614 = New System.Windows.Forms.Label()
+        Me.Label613 = New System.Windows.Forms.Label()
+        Me.Label612 = New System.Windows.Forms.Label()
+        Me.Label611 = New System.Windows.Forms.Label()
+        Me.Label610 = New System.Windows.Forms.Label()
+        Me.Label69 = New System.Windows.Forms.Label()
+        Me.Label68 = New System.Windows.Forms.Label()
+        Me.Label67 = New System.Windows.Forms.Label()
+        Me.Label73 = New System.Windows.Forms.Label()
+        Me.Label74 = New System.Windows.Forms.Label()
+        Me.Label622 = New System.Windows.Forms.Label()
+        Me.Label710 = New System.Windows.Forms.Label()
+        Me.Label75 = New System.Windows.Forms.Label()
+        Me.Label627 = New System.Windows.Forms.Label()
+        Me.Label76 = New System.Windows.Forms.Label()
+        Me.Label628 = New System.Windows.Forms.Label()
+        Me.Label79 = New System.Windows.Forms.Label()
+        Me.Label78 = New System.Windows.Forms.Label()
+        Me.Label77 = New System.Windows.Forms.Label()
+        Me.Label629 = New System.Windows.Forms.Label()
+        Me.Shape31 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape11 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape10 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape9 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape8 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Label636 = New System.Windows.Forms.Label()
+        Me.LineShape16 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape15 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape14 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape13 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape12 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Label87 = New System.Windows.Forms.Label()
+        Me.Label86 = New System.Windows.Forms.Label()
+        Me.Label85 = New System.Windows.Forms.Label()
+        Me.Label81 = New System.Windows.Forms.Label()
+        Me.Label84 = New System.Windows.Forms.Label()
+        Me.Label83 = New System.Windows.Forms.Label()
+        Me.Label82 = New System.Windows.Forms.Label()
+        Me.Label820 = New System.Windows.Forms.Label()
+        Me.Label632 = New System.Windows.Forms.Label()
+        Me.Label809 = New System.Windows.Forms.Label()
+        Me.Label808 = New System.Windows.Forms.Label()
+        Me.Label61 = New System.Windows.Forms.Label()
+        Me.Label60 = New System.Windows.Forms.Label()
+        Me.Label724 = New System.Windows.Forms.Label()
+        Me.Label130 = New System.Windows.Forms.Label()
+        Me.Label810 = New System.Windows.Forms.Label()
+        Me.LineShape18 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape17 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Shape10 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape20 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape19 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.Label812 = New System.Windows.Forms.Label()
+        Me.Label817 = New System.Windows.Forms.Label()
+        Me.Label813 = New System.Windows.Forms.Label()
+        Me.Label816 = New System.Windows.Forms.Label()
+        Me.Label814 = New System.Windows.Forms.Label()
+        Me.Label819 = New System.Windows.Forms.Label()
+        Me.Label818 = New System.Windows.Forms.Label()
+        Me.Label815 = New System.Windows.Forms.Label()
+        Me.Label811 = New System.Windows.Forms.Label()
+        Me.Label821 = New System.Windows.Forms.Label()
+        Me.Label729 = New System.Windows.Forms.Label()
+        Me.Label725 = New System.Windows.Forms.Label()
+        Me.Label726 = New System.Windows.Forms.Label()
+        Me.Label727 = New System.Windows.Forms.Label()
+        Me.Command10 = New System.Windows.Forms.Button()
+        Me.Label728 = New System.Windows.Forms.Label()
+        Me.Label790 = New System.Windows.Forms.Label()
+        Me.Label791 = New System.Windows.Forms.Label()
+        Me.Label792 = New System.Windows.Forms.Label()
+        Me.VScroll4 = New System.Windows.Forms.VScrollBar()
+        Me.Picture4 = New System.Windows.Forms.Panel()
+        Me.Picture21 = New System.Windows.Forms.Panel()
+        Me.Label788 = New System.Windows.Forms.Label()
+        Me.Label793 = New System.Windows.Forms.Label()
+        Me.Label794 = New System.Windows.Forms.Label()
+        Me.Command11 = New System.Windows.Forms.Button()
+        Me.Label755 = New System.Windows.Forms.Label()
+        Me.Label756 = New System.Windows.Forms.Label()
+        Me.Label752 = New System.Windows.Forms.Label()
+        Me.Label753 = New System.Windows.Forms.Label()
+        Me.Label754 = New System.Windows.Forms.Label()
+        Me.Label911 = New System.Windows.Forms.Label()
+        Me.Label921 = New System.Windows.Forms.Label()
+        Me.Label919 = New System.Windows.Forms.Label()
+        Me.Label918 = New System.Windows.Forms.Label()
+        Me.Label915 = New System.Windows.Forms.Label()
+        Me.Label917 = New System.Windows.Forms.Label()
+        Me.Label913 = New System.Windows.Forms.Label()
+        Me.Label916 = New System.Windows.Forms.Label()
+        Me.Label914 = New System.Windows.Forms.Label()
+        Me.Label912 = New System.Windows.Forms.Label()
+        Me.Label920 = New System.Windows.Forms.Label()
+        Me.Label39 = New System.Windows.Forms.Label()
+        Me.Label909 = New System.Windows.Forms.Label()
+        Me.Label908 = New System.Windows.Forms.Label()
+        Me.Label42 = New System.Windows.Forms.Label()
+        Me.Label43 = New System.Windows.Forms.Label()
+        Me.Label751 = New System.Windows.Forms.Label()
+        Me.Label45 = New System.Windows.Forms.Label()
+        Me.Label910 = New System.Windows.Forms.Label()
+        Me.Label2001 = New System.Windows.Forms.Label()
+        Me.Label48 = New System.Windows.Forms.Label()
+        Me.Label49 = New System.Windows.Forms.Label()
+        Me.Label905 = New System.Windows.Forms.Label()
+        Me.Label51 = New System.Windows.Forms.Label()
+        Me.Label52 = New System.Windows.Forms.Label()
+        Me.Label53 = New System.Windows.Forms.Label()
+        Me.Label54 = New System.Windows.Forms.Label()
+        Me.Label55 = New System.Windows.Forms.Label()
+        Me.Label743 = New System.Windows.Forms.Label()
+        Me.Label742 = New System.Windows.Forms.Label()
+        Me.Label741 = New System.Windows.Forms.Label()
+        Me.Label59 = New System.Windows.Forms.Label()
+        Me.Label740 = New System.Windows.Forms.Label()
+        Me.Label63 = New System.Windows.Forms.Label()
+        Me.Label739 = New System.Windows.Forms.Label()
+        Me.Label90 = New System.Windows.Forms.Label()
+        Me.Label738 = New System.Windows.Forms.Label()
+        Me.Label92 = New System.Windows.Forms.Label()
+        Me.Label744 = New System.Windows.Forms.Label()
+        Me.Label737 = New System.Windows.Forms.Label()
+        Me.Label615 = New System.Windows.Forms.Label()
+        Me.Label96 = New System.Windows.Forms.Label()
+        Me.Label97 = New System.Windows.Forms.Label()
+        Me.Label98 = New System.Windows.Forms.Label()
+        Me.Label99 = New System.Windows.Forms.Label()
+        Me.Label644 = New System.Windows.Forms.Label()
+        Me.Label106 = New System.Windows.Forms.Label()
+        Me.Label107 = New System.Windows.Forms.Label()
+        Me.Label108 = New System.Windows.Forms.Label()
+        Me.Label109 = New System.Windows.Forms.Label()
+        Me.Label111 = New System.Windows.Forms.Label()
+        Me.Label112 = New System.Windows.Forms.Label()
+        Me.Label734 = New System.Windows.Forms.Label()
+        Me.Label735 = New System.Windows.Forms.Label()
+        Me.Label736 = New System.Windows.Forms.Label()
+        Me.Label116 = New System.Windows.Forms.Label()
+        Me.Label1023 = New System.Windows.Forms.Label()
+        Me.Label652 = New System.Windows.Forms.Label()
+        Me.ShapeContainer2 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
+        Me.LineShape21 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape22 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape23 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape24 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape1 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape25 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape26 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape27 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape28 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape29 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape30 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape31 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape32 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape33 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape2 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape34 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape35 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape36 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape37 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape38 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape39 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape40 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape3 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape41 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape42 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape43 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape4 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.Picture5 = New System.Windows.Forms.Panel()
+        Me.Picture22 = New System.Windows.Forms.Panel()
+        Me.Label795 = New System.Windows.Forms.Label()
+        Me.Label796 = New System.Windows.Forms.Label()
+        Me.Label797 = New System.Windows.Forms.Label()
+        Me.Command12 = New System.Windows.Forms.Button()
+        Me.Label782 = New System.Windows.Forms.Label()
+        Me.Label783 = New System.Windows.Forms.Label()
+        Me.Label779 = New System.Windows.Forms.Label()
+        Me.Label780 = New System.Windows.Forms.Label()
+        Me.Label781 = New System.Windows.Forms.Label()
+        Me.Label1011 = New System.Windows.Forms.Label()
+        Me.Label1021 = New System.Windows.Forms.Label()
+        Me.Label1019 = New System.Windows.Forms.Label()
+        Me.Label1018 = New System.Windows.Forms.Label()
+        Me.Label1015 = New System.Windows.Forms.Label()
+        Me.Label1017 = New System.Windows.Forms.Label()
+        Me.Label1013 = New System.Windows.Forms.Label()
+        Me.Label1016 = New System.Windows.Forms.Label()
+        Me.Label1014 = New System.Windows.Forms.Label()
+        Me.Label1012 = New System.Windows.Forms.Label()
+        Me.Label1020 = New System.Windows.Forms.Label()
+        Me.Label57 = New System.Windows.Forms.Label()
+        Me.Label1009 = New System.Windows.Forms.Label()
+        Me.Label1008 = New System.Windows.Forms.Label()
+        Me.Label80 = New System.Windows.Forms.Label()
+        Me.Label91 = New System.Windows.Forms.Label()
+        Me.Label778 = New System.Windows.Forms.Label()
+        Me.Label94 = New System.Windows.Forms.Label()
+        Me.Label1010 = New System.Windows.Forms.Label()
+        Me.Label2002 = New System.Windows.Forms.Label()
+        Me.Label115 = New System.Windows.Forms.Label()
+        Me.Label119 = New System.Windows.Forms.Label()
+        Me.Label1005 = New System.Windows.Forms.Label()
+        Me.Label121 = New System.Windows.Forms.Label()
+        Me.Label122 = New System.Windows.Forms.Label()
+        Me.Label123 = New System.Windows.Forms.Label()
+        Me.Label124 = New System.Windows.Forms.Label()
+        Me.Label125 = New System.Windows.Forms.Label()
+        Me.Label772 = New System.Windows.Forms.Label()
+        Me.Label771 = New System.Windows.Forms.Label()
+        Me.Label770 = New System.Windows.Forms.Label()
+        Me.Label129 = New System.Windows.Forms.Label()
+        Me.Label769 = New System.Windows.Forms.Label()
+        Me.Label132 = New System.Windows.Forms.Label()
+        Me.Label768 = New System.Windows.Forms.Label()
+        Me.Label134 = New System.Windows.Forms.Label()
+        Me.Label767 = New System.Windows.Forms.Label()
+        Me.Label136 = New System.Windows.Forms.Label()
+        Me.Label773 = New System.Windows.Forms.Label()
+        Me.Label766 = New System.Windows.Forms.Label()
+        Me.Label139 = New System.Windows.Forms.Label()
+        Me.Label140 = New System.Windows.Forms.Label()
+        Me.Label154 = New System.Windows.Forms.Label()
+        Me.Label1024 = New System.Windows.Forms.Label()
+        Me.Label687 = New System.Windows.Forms.Label()
+        Me.Label200 = New System.Windows.Forms.Label()
+        Me.Label201 = New System.Windows.Forms.Label()
+        Me.Label202 = New System.Windows.Forms.Label()
+        Me.Label2000 = New System.Windows.Forms.Label()
+        Me.HScroll2 = New System.Windows.Forms.HScrollBar()
+        Me.Label141 = New System.Windows.Forms.Label()
+        Me.Label142 = New System.Windows.Forms.Label()
+        Me.Label143 = New System.Windows.Forms.Label()
+        Me.Label144 = New System.Windows.Forms.Label()
+        Me.Label145 = New System.Windows.Forms.Label()
+        Me.Label146 = New System.Windows.Forms.Label()
+        Me.Label147 = New System.Windows.Forms.Label()
+        Me.Label148 = New System.Windows.Forms.Label()
+        Me.Label149 = New System.Windows.Forms.Label()
+        Me.Label150 = New System.Windows.Forms.Label()
+        Me.Label763 = New System.Windows.Forms.Label()
+        Me.Label764 = New System.Windows.Forms.Label()
+        Me.Label765 = New System.Windows.Forms.Label()
+        Me.ShapeContainer3 = New Microsoft.VisualBasic.PowerPacks.ShapeContainer()
+        Me.LineShape44 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape45 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape46 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape47 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape5 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape48 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape49 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape50 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape51 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape52 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape53 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape54 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape55 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape56 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape6 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape57 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape58 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape59 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape60 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape61 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape62 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape63 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape7 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.LineShape64 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape65 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.LineShape66 = New Microsoft.VisualBasic.PowerPacks.LineShape()
+        Me.RectangleShape8 = New Microsoft.VisualBasic.PowerPacks.RectangleShape()
+        Me.VScroll5 = New System.Windows.Forms.VScrollBar()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column6 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Column8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider()
+        Me.BackPanel.SuspendLayout()
+        Me.SSTab1.SuspendLayout()
+        Me.TabPage1.SuspendLayout()
+        Me.TabPage2.SuspendLayout()
+        Me.TabPage3.SuspendLayout()
+        Me.TabPage4.SuspendLayout()
+        Me.TabPage5.SuspendLayout()
+        Me.Picture3.SuspendLayout()
+        Me.Picture4.SuspendLayout()
+        Me.Picture5.SuspendLayout()
+        Me.Picture20.SuspendLayout()
+        Me.Picture21.SuspendLayout()
+        Me.Picture22.SuspendLayout()
+        Me.Frame10.SuspendLayout()
+        Me.Frame11.SuspendLayout()
+        Me.Frame12.SuspendLayout()
+        Me.Frm20.SuspendLayout()
+        Me.Frm21.SuspendLayout()
+        Me.Frm22.SuspendLayout()
+        CType(Me.pict3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.FGrid, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Pic1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Pic2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Pic3, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Pic5, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Pic6, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        Me.BackPanel.Controls.Add(Me.SSTab1)
+        Me.BackPanel.Controls.Add(Me.HScroll2)
+        Me.BackPanel.Location = New System.Drawing.Point(0, 0)
+        Me.BackPanel.Name = "BackPanel"
+        Me.BackPanel.Size = New System.Drawing.Size(978, 815)
+        Me.BackPanel.TabIndex = 0
+        Me.SSTab1.Controls.Add(Me.TabPage1)
+        Me.SSTab1.Controls.Add(Me.TabPage2)
+        Me.SSTab1.Controls.Add(Me.TabPage3)
+        Me.SSTab1.Controls.Add(Me.TabPage4)
+        Me.SSTab1.Controls.Add(Me.TabPage5)
+        Me.SSTab1.ItemSize = New System.Drawing.Size(120, 25)
+        Me.SSTab1.Location = New System.Drawing.Point(8, 8)
+        Me.SSTab1.Name = "SSTab1"
+        Me.SSTab1.SelectedIndex = 0
+        Me.SSTab1.Size = New System.Drawing.Size(905, 783)
+        Me.SSTab1.SizeMode = System.Windows.Forms.TabSizeMode.Fixed
+        Me.SSTab1.TabIndex = 0
+        Me.TabPage1.BackColor = System.Drawing.SystemColors.Control
+        Me.TabPage1.Controls.Add(Me.Label110)
+        Me.TabPage1.Controls.Add(Me.Label32)
+        Me.TabPage1.Controls.Add(Me.Label24)
+        Me.TabPage1.Controls.Add(Me.ファイル保存)
+        Me.TabPage1.Controls.Add(Me.Label100)
+        Me.TabPage1.Controls.Add(Me.pict3)
+        Me.TabPage1.Controls.Add(Me.FGrid)
+        Me.TabPage1.Location = New System.Drawing.Point(4, 29)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Size = New System.Drawing.Size(897, 750)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.Text = "計算結果"
+        Me.Label110.AutoSize = True
+        Me.Label110.BackColor = System.Drawing.SystemColors.Control
+        Me.Label110.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label110.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label110.Location = New System.Drawing.Point(90, 511)
+        Me.Label110.Name = "Label110"
+        Me.Label110.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label110.Size = New System.Drawing.Size(53, 12)
+        Me.Label110.TabIndex = 4
+        Me.Label32.AutoSize = True
+        Me.Label32.BackColor = System.Drawing.SystemColors.Control
+        Me.Label32.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label32.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label32.Location = New System.Drawing.Point(200, 511)
+        Me.Label32.Name = "Label32"
+        Me.Label32.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label32.Size = New System.Drawing.Size(89, 12)
+        Me.Label32.TabIndex = 3
+        Me.Label32.Text = "照査線通過データ"
+        Me.Label24.AutoSize = True
+        Me.Label24.BackColor = System.Drawing.SystemColors.Control
+        Me.Label24.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label24.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label24.Location = New System.Drawing.Point(14, 511)
+        Me.Label24.Name = "Label24"
+        Me.Label24.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label24.Size = New System.Drawing.Size(71, 12)
+        Me.Label24.TabIndex = 2
+        Me.Label24.Text = "照査位置 X ="
+        Me.ファイル保存.BackColor = System.Drawing.Color.FromArgb(224, 224, 224)
+        Me.ファイル保存.Cursor = System.Windows.Forms.Cursors.Default
+        Me.ファイル保存.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.ファイル保存.Location = New System.Drawing.Point(592, 499)
+        Me.ファイル保存.Name = "ファイル保存"
+        Me.ファイル保存.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.ファイル保存.Size = New System.Drawing.Size(97, 25)
+        Me.ファイル保存.TabIndex = 5
+        Me.ファイル保存.Text = "ファイル保存"
+        Me.ファイル保存.UseVisualStyleBackColor = False
+        Me.Label100.AutoSize = True
+        Me.Label100.BackColor = System.Drawing.Color.White
+        Me.Label100.Font = New System.Drawing.Font("MS UI Gothic", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label100.Location = New System.Drawing.Point(14, 12)
+        Me.Label100.Name = "Label100"
+        Me.Label100.Size = New System.Drawing.Size(87, 15)
+        Me.Label100.TabIndex = 6
+        Me.Label100.Text = "照査点NO1"
+        Me.Label100.Location = New System.Drawing.Point(16, 10)
+        Me.pict3.BackColor = System.Drawing.Color.White
+        Me.pict3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.pict3.Location = New System.Drawing.Point(14, 8)
+        Me.pict3.Name = "pict3"
+        Me.pict3.Size = New System.Drawing.Size(675, 490)
+        Me.pict3.TabIndex = 0
+        Me.pict3.TabStop = False
+        Me.FGrid.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column1, Me.Column2, Me.Column3, Me.Column4, Me.Column5, Me.Column6, Me.Column7, Me.Column8})
+        Me.FGrid.Location = New System.Drawing.Point(14, 528)
+        Me.FGrid.Name = "FGrid"
+        Me.FGrid.RowTemplate.Height = 20
+        Me.FGrid.Size = New System.Drawing.Size(675, 203)
+        Me.FGrid.TabIndex = 1
+        Me.Column1.HeaderText = "Column1"
+        Me.Column1.Name = "Column1"
+        Me.Column2.HeaderText = "Column2"
+        Me.Column2.Name = "Column2"
+        Me.Column3.HeaderText = "Column3"
+        Me.Column3.Name = "Column3"
+        Me.Column4.HeaderText = "Column4"
+        Me.Column4.Name = "Column4"
+        Me.Column5.HeaderText = "Column5"
+        Me.Column5.Name = "Column5"
+        Me.Column6.HeaderText = "Column6"
+        Me.Column6.Name = "Column6"
+        Me.Column7.HeaderText = "Column7"
+        Me.Column7.Name = "Column7"
+        Me.Column8.HeaderText = "Column8"
+        Me.Column8.Name = "Column8"
+        Me.HScroll2.Cursor = System.Windows.Forms.Cursors.Default
+        Me.HScroll2.LargeChange = 1
+        Me.HScroll2.Location = New System.Drawing.Point(0, 797)
+        Me.HScroll2.Maximum = 32767
+        Me.HScroll2.Name = "HScroll2"
+        Me.HScroll2.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.HScroll2.Size = New System.Drawing.Size(978, 18)
+        Me.HScroll2.TabIndex = 27
+        Me.HScroll2.Visible = False
+        Me.TabPage2.BackColor = System.Drawing.SystemColors.Control
+        Me.TabPage2.Controls.Add(Me.Frame10)
+        Me.TabPage2.Controls.Add(Me.Frm20)
+        Me.TabPage2.Controls.Add(Me.Label101)
+        Me.TabPage2.Controls.Add(Me.Pic1)
+        Me.TabPage2.Controls.Add(Me.VScroll3)
+        Me.TabPage2.Controls.Add(Me.Picture3)
+        Me.TabPage2.Location = New System.Drawing.Point(4, 29)
+        Me.TabPage2.Name = "TabPage2"
+        Me.TabPage2.Size = New System.Drawing.Size(897, 750)
+        Me.TabPage2.TabIndex = 1
+        Me.TabPage2.Text = "跳躍量分析"
+        Me.Frame10.BackColor = System.Drawing.SystemColors.Control
+        Me.Frame10.Controls.Add(Me.Option30)
+        Me.Frame10.Controls.Add(Me.Option33)
+        Me.Frame10.Controls.Add(Me.Option32)
+        Me.Frame10.Controls.Add(Me.Option31)
+        Me.Frame10.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Frame10.Location = New System.Drawing.Point(714, 164)
+        Me.Frame10.Name = "Frame10"
+        Me.Frame10.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Frame10.Size = New System.Drawing.Size(124, 147)
+        Me.Frame10.TabIndex = 158
+        Me.Frame10.TabStop = False
+        Me.Frame10.Text = "理論曲線の表示"
+        Me.Option30.AutoSize = True
+        Me.Option30.BackColor = System.Drawing.SystemColors.Control
+        Me.Option30.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Option30.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Option30.Location = New System.Drawing.Point(8, 24)
+        Me.Option30.Name = "Option30"
+        Me.Option30.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Option30.Size = New System.Drawing.Size(47, 16)
+        Me.Option30.TabIndex = 161
+        Me.Option30.TabStop = True
+        Me.Option30.Text = "自動"
+        Me.Option30.UseVisualStyleBackColor = False
+        Me.Option33.AutoSize = True
+        Me.Option33.BackColor = System.Drawing.SystemColors.Control
+        Me.Option33.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Option33.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Option33.Location = New System.Drawing.Point(8, 112)
+        Me.Option33.Name = "Option33"
+        Me.Option33.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Option33.Size = New System.Drawing.Size(59, 16)
+        Me.Option33.TabIndex = 160
+        Me.Option33.TabStop = True
+        Me.Option33.Text = "全表示"
+        Me.Option33.UseVisualStyleBackColor = False
+        Me.Option32.AutoSize = True
+        Me.Option32.BackColor = System.Drawing.SystemColors.Control
+        Me.Option32.Checked = True
+        Me.Option32.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Option32.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Option32.Location = New System.Drawing.Point(8, 83)
+        Me.Option32.Name = "Option32"
+        Me.Option32.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Option32.Size = New System.Drawing.Size(95, 16)
+        Me.Option32.TabIndex = 159
+        Me.Option32.TabStop = True
+        Me.Option32.Text = "対数正規分布"
+        Me.Option32.UseVisualStyleBackColor = False
+        Me.Option31.AutoSize = True
+        Me.Option31.BackColor = System.Drawing.SystemColors.Control
+        Me.Option31.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Option31.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Option31.Location = New System.Drawing.Point(8, 54)
+        Me.Option31.Name = "Option31"
+        Me.Option31.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Option31.Size = New System.Drawing.Size(95, 16)
+        Me.Option31.TabIndex = 158
+        Me.Option31.TabStop = True
+        Me.Option31.Text = "正規分布曲線"
+        Me.Option31.UseVisualStyleBackColor = False
+        Me.Frm20.BackColor = System.Drawing.SystemColors.Control
+        Me.Frm20.Controls.Add(Me.Label4)
+        Me.Frm20.Controls.Add(Me.Line3)
+        Me.Frm20.Controls.Add(Me.Label5)
+        Me.Frm20.Controls.Add(Me.Line4)
+        Me.Frm20.Controls.Add(Me.Label14)
+        Me.Frm20.Controls.Add(Me.Line5)
+        Me.Frm20.Controls.Add(Me.Label16)
+        Me.Frm20.Controls.Add(Me.Line6)
+        Me.Frm20.Controls.Add(Me.Label18)
+        Me.Frm20.Controls.Add(Me.Line7)
+        Me.Frm20.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Frm20.Location = New System.Drawing.Point(714, 12)
+        Me.Frm20.Name = "Frm20"
+        Me.Frm20.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Frm20.Size = New System.Drawing.Size(124, 133)
+        Me.Frm20.TabIndex = 82
+        Me.Frm20.TabStop = False
+        Me.Frm20.Text = "凡例"
+        Me.Label4.AutoSize = True
+        Me.Label4.BackColor = System.Drawing.SystemColors.Control
+        Me.Label4.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label4.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label4.Location = New System.Drawing.Point(40, 106)
+        Me.Label4.Name = "Label4"
+        Me.Label4.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label4.Size = New System.Drawing.Size(53, 12)
+        Me.Label4.TabIndex = 86
+        Me.Label4.Text = "累計頻度"
+        Me.Line3.BackColor = System.Drawing.Color.Green
+        Me.Line3.Location = New System.Drawing.Point(8, 111)
+        Me.Line3.Name = "Line3"
+        Me.Line3.Size = New System.Drawing.Size(19, 1)
+        Me.Line3.TabIndex = 87
+        Me.Label5.AutoSize = True
+        Me.Label5.BackColor = System.Drawing.SystemColors.Control
+        Me.Label5.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label5.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label5.Location = New System.Drawing.Point(40, 84)
+        Me.Label5.Name = "Label5"
+        Me.Label5.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label5.Size = New System.Drawing.Size(77, 12)
+        Me.Label5.TabIndex = 85
+        Me.Label5.Text = "対数正規累計"
+        Me.Line4.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Line4.Location = New System.Drawing.Point(8, 90)
+        Me.Line4.Name = "Line4"
+        Me.Line4.Size = New System.Drawing.Size(19, 1)
+        Me.Line4.TabIndex = 88
+        Me.Label14.AutoSize = True
+        Me.Label14.BackColor = System.Drawing.SystemColors.Control
+        Me.Label14.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label14.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label14.Location = New System.Drawing.Point(40, 63)
+        Me.Label14.Name = "Label14"
+        Me.Label14.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label14.Size = New System.Drawing.Size(77, 12)
+        Me.Label14.TabIndex = 84
+        Me.Label14.Text = "対数正規分布"
+        Me.Line5.BackColor = System.Drawing.Color.FromArgb(CType(CType(0, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(0, Byte), Integer))
+        Me.Line5.Location = New System.Drawing.Point(8, 68)
+        Me.Line5.Name = "Line5"
+        Me.Line5.Size = New System.Drawing.Size(19, 1)
+        Me.Line5.TabIndex = 89
+        Me.Label16.AutoSize = True
+        Me.Label16.BackColor = System.Drawing.SystemColors.Control
+        Me.Label16.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label16.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label16.Location = New System.Drawing.Point(40, 42)
+        Me.Label16.Name = "Label16"
+        Me.Label16.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label16.Size = New System.Drawing.Size(77, 12)
+        Me.Label16.TabIndex = 83
+        Me.Label16.Text = "正規分布累計"
+        Me.Line6.BackColor = System.Drawing.Color.Red
+        Me.Line6.Location = New System.Drawing.Point(8, 47)
+        Me.Line6.Name = "Line6"
+        Me.Line6.Size = New System.Drawing.Size(19, 1)
+        Me.Line6.TabIndex = 90
+        Me.Label18.AutoSize = True
+        Me.Label18.BackColor = System.Drawing.SystemColors.Control
+        Me.Label18.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label18.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label18.Location = New System.Drawing.Point(40, 20)
+        Me.Label18.Name = "Label18"
+        Me.Label18.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label18.Size = New System.Drawing.Size(77, 12)
+        Me.Label18.TabIndex = 82
+        Me.Label18.Text = "正規分布曲線"
+        Me.Line7.BackColor = System.Drawing.Color.Red
+        Me.Line7.Location = New System.Drawing.Point(8, 26)
+        Me.Line7.Name = "Line7"
+        Me.Line7.Size = New System.Drawing.Size(19, 1)
+        Me.Line7.TabIndex = 91
+        Me.Label101.AutoSize = True
+        Me.Label101.BackColor = System.Drawing.Color.White
+        Me.Label101.Font = New System.Drawing.Font("MS UI Gothic", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.Label101.Location = New System.Drawing.Point(14, 12)
+        Me.Label101.Name = "Label101"
+        Me.Label101.Size = New System.Drawing.Size(87, 15)
+        Me.Label101.TabIndex = 6
+        Me.Label101.Text = "照査点NO1"
+        Me.Pic1.BackColor = System.Drawing.Color.White
+        Me.Pic1.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Pic1.Location = New System.Drawing.Point(12, 10)
+        Me.Pic1.Name = "Pic1"
+        Me.Pic1.Size = New System.Drawing.Size(680, 370)
+        Me.Pic1.TabIndex = 5
+        Me.Pic1.TabStop = False
+        Me.VScroll3.LargeChange = 100
+        Me.VScroll3.Location = New System.Drawing.Point(834, 397)
+        Me.VScroll3.Name = "VScroll3"
+        Me.VScroll3.Size = New System.Drawing.Size(17, 278)
+        Me.VScroll3.TabIndex = 160
+        Me.Picture3.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
+        Me.Picture3.Controls.Add(Me.Picture20)
+        Me.Picture3.Location = New System.Drawing.Point(12, 394)
+        Me.Picture3.Name = "Picture3"
+        Me.Picture3.Size = New System.Drawing.Size(819, 280)
+        Me.Picture3.TabIndex = 159
+        Me.Picture20.Controls.Add(Me.Label200)
+        Me.Picture20.Controls.Add(Me.Label790)
+        Me.Picture20.Controls.Add(Me.Label791)
+        Me.Picture20.Controls.Add(Me.Label792)
+        Me.Picture20.Controls.Add(Me.Command10)
+        Me.Picture20.Controls.Add(Me.Label728)
+        Me.Picture20.Controls.Add(Me.Label729)
+        Me.Picture20.Controls.Add(Me.Label725)
+        Me.Picture20.Controls.Add(Me.Label726)
+        Me.Picture20.Controls.Add(Me.Label727)
+        Me.Picture20.Controls.Add(Me.Label811)
+        Me.Picture20.Controls.Add(Me.Label821)
+        Me.Picture20.Controls.Add(Me.Label819)
+        Me.Picture20.Controls.Add(Me.Label818)
+        Me.Picture20.Controls.Add(Me.Label815)
+        Me.Picture20.Controls.Add(Me.Label817)
+        Me.Picture20.Controls.Add(Me.Label813)
+        Me.Picture20.Controls.Add(Me.Label816)
+        Me.Picture20.Controls.Add(Me.Label814)
+        Me.Picture20.Controls.Add(Me.Label812)
+        Me.Picture20.Controls.Add(Me.Label820)
+        Me.Picture20.Controls.Add(Me.Label632)
+        Me.Picture20.Controls.Add(Me.Label809)
+        Me.Picture20.Controls.Add(Me.Label808)
+        Me.Picture20.Controls.Add(Me.Label61)
+        Me.Picture20.Controls.Add(Me.Label60)
+        Me.Picture20.Controls.Add(Me.Label724)
+        Me.Picture20.Controls.Add(Me.Label130)
+        Me.Picture20.Controls.Add(Me.Label810)
+        Me.Picture20.Controls.Add(Me.Label2000)
+        Me.Picture20.Controls.Add(Me.Label87)
+        Me.Picture20.Controls.Add(Me.Label86)
+        Me.Picture20.Controls.Add(Me.Label85)
+        Me.Picture20.Controls.Add(Me.Label81)
+        Me.Picture20.Controls.Add(Me.Label84)
+        Me.Picture20.Controls.Add(Me.Label83)
+        Me.Picture20.Controls.Add(Me.Label82)
+        Me.Picture20.Controls.Add(Me.Label636)
+        Me.Picture20.Controls.Add(Me.Label79)
+        Me.Picture20.Controls.Add(Me.Label78)
+        Me.Picture20.Controls.Add(Me.Label77)
+        Me.Picture20.Controls.Add(Me.Label629)
+        Me.Picture20.Controls.Add(Me.Label76)
+        Me.Picture20.Controls.Add(Me.Label628)
+        Me.Picture20.Controls.Add(Me.Label75)
+        Me.Picture20.Controls.Add(Me.Label627)
+        Me.Picture20.Controls.Add(Me.Label74)
+        Me.Picture20.Controls.Add(Me.Label622)
+        Me.Picture20.Controls.Add(Me.Label710)
+        Me.Picture20.Controls.Add(Me.Label73)
+        Me.Picture20.Controls.Add(Me.Label614)
+        Me.Picture20.Controls.Add(Me.Label613)
+        Me.Picture20.Controls.Add(Me.Label612)
+        Me.Picture20.Controls.Add(Me.Label611)
+        Me.Picture20.Controls.Add(Me.Label610)
+        Me.Picture20.Controls.Add(Me.Label69)
+        Me.Picture20.Controls.Add(Me.Label68)
+        Me.Picture20.Controls.Add(Me.Label67)
+        Me.Picture20.Controls.Add(Me.Label618)
+        Me.Picture20.Controls.Add(Me.Label64)
+        Me.Picture20.Controls.Add(Me.Label65)
+        Me.Picture20.Controls.Add(Me.Label66)
+        Me.Picture20.Controls.Add(Me.Label70)
+        Me.Picture20.Controls.Add(Me.Label71)
+        Me.Picture20.Controls.Add(Me.Label72)
+        Me.Picture20.Controls.Add(Me.Label619)
+        Me.Picture20.Controls.Add(Me.Label1022)
+        Me.Picture20.Controls.Add(Me.Label617)
+        Me.Picture20.Controls.Add(Me.ShapeContainer1)
+        Me.Picture20.Location = New System.Drawing.Point(28, 2)
+        Me.Picture20.Name = "Picture20"
+        Me.Picture20.Size = New System.Drawing.Size(819, 280)
+        Me.Picture20.TabIndex = 0
+        Me.Label200.BackColor = System.Drawing.SystemColors.Control
+        Me.Label200.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label200.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label200.Location = New System.Drawing.Point(305, 3)
+        Me.Label200.Name = "Label200"
+        Me.Label200.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label200.Size = New System.Drawing.Size(150, 12)
+        Me.Label200.TabIndex = 273
+        Me.Label200.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label790.BackColor = System.Drawing.SystemColors.Control
+        Me.Label790.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label790.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label790.Location = New System.Drawing.Point(150, 23)
+        Me.Label790.Name = "Label790"
+        Me.Label790.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label790.Size = New System.Drawing.Size(50, 12)
+        Me.Label790.TabIndex = 31
+        Me.Label790.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label791.BackColor = System.Drawing.SystemColors.Control
+        Me.Label791.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label791.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label791.Location = New System.Drawing.Point(150, 43)
+        Me.Label791.Name = "Label791"
+        Me.Label791.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label791.Size = New System.Drawing.Size(50, 12)
+        Me.Label791.TabIndex = 30
+        Me.Label791.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label792.BackColor = System.Drawing.SystemColors.Control
+        Me.Label792.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label792.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label792.Location = New System.Drawing.Point(150, 63)
+        Me.Label792.Name = "Label792"
+        Me.Label792.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label792.Size = New System.Drawing.Size(50, 12)
+        Me.Label792.TabIndex = 29
+        Me.Label792.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Command10.BackColor = System.Drawing.Color.FromArgb(224, 224, 224)
+        Me.Command10.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Command10.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Command10.Location = New System.Drawing.Point(461, 187)
+        Me.Command10.Name = "Command10"
+        Me.Command10.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Command10.Size = New System.Drawing.Size(97, 21)
+        Me.Command10.TabIndex = 29
+        Me.Command10.Text = "分布指定（変更）"
+        Me.Command10.UseVisualStyleBackColor = False
+        Me.Label728.BackColor = System.Drawing.SystemColors.Control
+        Me.Label728.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label728.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label728.Location = New System.Drawing.Point(563, 242)
+        Me.Label728.Name = "Label728"
+        Me.Label728.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label728.Size = New System.Drawing.Size(132, 12)
+        Me.Label728.TabIndex = 80
+        Me.Label728.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label729.BackColor = System.Drawing.SystemColors.Control
+        Me.Label729.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label729.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label729.Location = New System.Drawing.Point(563, 186)
+        Me.Label729.Name = "Label729"
+        Me.Label729.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label729.Size = New System.Drawing.Size(170, 25)
+        Me.Label729.TabIndex = 35
+        Me.Label729.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label725.BackColor = System.Drawing.SystemColors.Control
+        Me.Label725.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label725.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label725.Location = New System.Drawing.Point(336, 192)
+        Me.Label725.Name = "Label725"
+        Me.Label725.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label725.Size = New System.Drawing.Size(130, 12)
+        Me.Label725.TabIndex = 81
+        Me.Label725.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label726.BackColor = System.Drawing.SystemColors.Control
+        Me.Label726.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label726.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label726.Location = New System.Drawing.Point(336, 221)
+        Me.Label726.Name = "Label726"
+        Me.Label726.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label726.Size = New System.Drawing.Size(50, 12)
+        Me.Label726.TabIndex = 80
+        Me.Label726.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label727.BackColor = System.Drawing.SystemColors.Control
+        Me.Label727.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label727.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label727.Location = New System.Drawing.Point(336, 242)
+        Me.Label727.Name = "Label727"
+        Me.Label727.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label727.Size = New System.Drawing.Size(160, 12)
+        Me.Label727.TabIndex = 79
+        Me.Label727.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label811.BackColor = System.Drawing.SystemColors.Control
+        Me.Label811.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label811.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label811.Location = New System.Drawing.Point(563, 55)
+        Me.Label811.Name = "Label811"
+        Me.Label811.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label811.Size = New System.Drawing.Size(175, 25)
+        Me.Label811.TabIndex = 64
+        Me.Label811.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label821.BackColor = System.Drawing.SystemColors.Control
+        Me.Label821.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label821.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label821.Location = New System.Drawing.Point(563, 27)
+        Me.Label821.Name = "Label821"
+        Me.Label821.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label821.Size = New System.Drawing.Size(172, 25)
+        Me.Label821.TabIndex = 63
+        Me.Label821.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label819.BackColor = System.Drawing.SystemColors.Control
+        Me.Label819.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label819.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label819.Location = New System.Drawing.Point(360, 143)
+        Me.Label819.Name = "Label819"
+        Me.Label819.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label819.Size = New System.Drawing.Size(190, 12)
+        Me.Label819.TabIndex = 80
+        Me.Label819.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Label818.BackColor = System.Drawing.SystemColors.Control
+        Me.Label818.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label818.ForeColor = System.Drawing.Color.Black
+        Me.Label818.Location = New System.Drawing.Point(487, 123)
+        Me.Label818.Name = "Label818"
+        Me.Label818.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label818.Size = New System.Drawing.Size(35, 12)
+        Me.Label818.TabIndex = 79
+        Me.Label818.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label815.BackColor = System.Drawing.SystemColors.Control
+        Me.Label815.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label815.ForeColor = System.Drawing.Color.Black
+        Me.Label815.Location = New System.Drawing.Point(368, 123)
+        Me.Label815.Name = "Label815"
+        Me.Label815.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label815.Size = New System.Drawing.Size(35, 12)
+        Me.Label815.TabIndex = 78
+        Me.Label815.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label817.BackColor = System.Drawing.SystemColors.Control
+        Me.Label817.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label817.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label817.Location = New System.Drawing.Point(457, 103)
+        Me.Label817.Name = "Label817"
+        Me.Label817.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label817.Size = New System.Drawing.Size(90, 12)
+        Me.Label817.TabIndex = 79
+        Me.Label817.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label813.BackColor = System.Drawing.SystemColors.Control
+        Me.Label813.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label813.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label813.Location = New System.Drawing.Point(338, 83)
+        Me.Label813.Name = "Label813"
+        Me.Label813.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label813.Size = New System.Drawing.Size(90, 12)
+        Me.Label813.TabIndex = 76
+        Me.Label813.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label816.BackColor = System.Drawing.SystemColors.Control
+        Me.Label816.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label816.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label816.Location = New System.Drawing.Point(457, 83)
+        Me.Label816.Name = "Label816"
+        Me.Label816.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label816.Size = New System.Drawing.Size(90, 12)
+        Me.Label816.TabIndex = 78
+        Me.Label816.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label814.BackColor = System.Drawing.SystemColors.Control
+        Me.Label814.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label814.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label814.Location = New System.Drawing.Point(338, 103)
+        Me.Label814.Name = "Label814"
+        Me.Label814.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label814.Size = New System.Drawing.Size(90, 12)
+        Me.Label814.TabIndex = 77
+        Me.Label814.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        Me.Label812.BackColor = System.Drawing.SystemColors.Control
+        Me.Label812.Cursor = System.Windows.Forms.Cursors.Default
+        Me.Label812.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.Label812.Location = New System.Drawing.Point(368, 23)
+        Me.Label812.Name = "Label812"
+        Me.Label812.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.Label812.Size = New System.Drawing.Size(155, 12)
+        Me.InitializeComponentPart2()
+        Me.InitializeComponentPart3()
+        Me.InitializeComponentPart4()
+        Me.InitializeComponentPart5()
+    End Sub
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart2()
         Me.Label812.TabIndex = 48
         Me.Label820.AutoSize = True
