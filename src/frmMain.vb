@@ -859,6 +859,12 @@ Partial Public Class frmMain
 
         RemoveHandler SystemEvents.UserPreferenceChanged, AddressOf SystemEvents_UserPreferencesChanged
 
+        ' The owned windows (slopeshape, monitor) are closed first: slopeshape keeps its place for
+        ' Option.ini as it closes, and Mono does not close them with their owner.
+        For Each frm As Form In Me.OwnedForms
+            frm.Close()
+        Next
+
         ' Option.ini in the layout InitialSetting reads: version, the six folders, then the
         ' slopeshape window (Left, Top, Width, Height, WindowState).
         Dim strOption() As String = {mFileSave.NewVersion, mInitial.m_SlopeShapeFolderPath, mFileSave.m_EvlatiaFolderPath, _
@@ -870,6 +876,16 @@ Partial Public Class frmMain
         ' The splash stays open behind the main window. Closing it too ends the program.
         frmSplash.Close()
 
+    End Sub
+
+    '-------------------------------------------------------------
+    '   メインフォームのリサイズ
+    '-------------------------------------------------------------
+    Private Sub frmMain_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+        ' The window gets its real height only after Load (maximized) or when the user resizes it,
+        ' so VScroll1 is set again then. YY is 0 until Load has run.
+        If YY = 0 Or Me.WindowState = FormWindowState.Minimized Then Exit Sub
+        SetScrollBar()
     End Sub
 
     '-------------------------------------------------------------

@@ -75,6 +75,7 @@ Partial Class monitor
         Me.FGrid.AllowUserToAddRows = False
         Me.FGrid.AllowUserToDeleteRows = False
         Me.FGrid.AllowUserToResizeRows = False
+        Me.FGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.Fill
         Me.FGrid.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
                     Or System.Windows.Forms.AnchorStyles.Left) _
                     Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)

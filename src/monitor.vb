@@ -43,10 +43,8 @@ Public Class monitor
                         kind = "転がり"
                     Case 3
                         kind = "飛行"
-                    Case 40, 51
+                    Case 40, 41, 51
                         kind = "衝突"
-                    Case 41
-                        kind = "壁衝突"
                     Case -1
                         kind = "停止"
                     Case Else
@@ -57,18 +55,18 @@ Public Class monitor
                           Va(n, k).ToString("##0.000"), (Ba(n, k) * 180 / System.Math.PI).ToString("##0.00"), kind)
             Next k
             If b = True And monitorRow >= 1 And monitorRow <= .Rows.Count Then
-                .Rows(monitorRow - 1).Selected = True
+                .CurrentCell = .Rows(monitorRow - 1).Cells(0)
                 .FirstDisplayedScrollingRowIndex = monitorRow - 1
             End If
         End With
         FlagGridFill = False
     End Sub
 
-    Private Sub FGrid_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid.SelectionChanged
+    Private Sub FGrid_CurrentCellChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles FGrid.CurrentCellChanged
         If FlagGridFill = True Then Exit Sub
-        If FGrid.SelectedRows.Count = 0 Then Exit Sub
+        If FGrid.CurrentCell Is Nothing Then Exit Sub
         ' Grid rows start at 0 and monitorRow at 1.
-        monitorRow = FGrid.SelectedRows(0).Index + 1
+        monitorRow = FGrid.CurrentCell.RowIndex + 1
         If Not NewForm Is Nothing Then NewForm.pict.Refresh()
     End Sub
 

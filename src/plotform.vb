@@ -719,7 +719,7 @@ Public Class plotform
 
                 End If
                 With monitor.FGrid
-                    .Rows(monitorRow - 1).Selected = True
+                    .CurrentCell = .Rows(monitorRow - 1).Cells(0)
                     .FirstDisplayedScrollingRowIndex = monitorRow - 1
                     .Select()
                 End With
@@ -784,7 +784,7 @@ Public Class plotform
         monitorRow = I + 1
         pict.Refresh()
         With monitor.FGrid
-            .Rows(monitorRow - 1).Selected = True
+            .CurrentCell = .Rows(monitorRow - 1).Cells(0)
             .FirstDisplayedScrollingRowIndex = monitorRow - 1
         End With
     End Sub

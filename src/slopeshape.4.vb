@@ -670,6 +670,8 @@ Partial Public Class slopeshape
         Dim xmin, xmax, ymin, ymax, pitch, v As Single
         Dim g As Graphics = e.Graphics
         SlopeScale = 0
+        ' The grid gets its rows in slopeshape_Shown (ControlSetting).
+        If FGrid.Rows.Count < MaxRow Then Exit Sub
         xmin = Single.MaxValue : ymin = Single.MaxValue : xmax = Single.MinValue : ymax = Single.MinValue
         For i = 0 To MaxRow - 1
             If IsSlopePoint(i) Then

@@ -556,6 +556,7 @@ Partial Public Class slopeshape
                 .Items.Add("水") ' Aqua
                 .Items.Add("草") ' Grass
                 .Items.Add("濃草") ' Dark grass
+                .EndUpdate()
                 ' IMCmbIndex is read at i + 2 and is 1-based. A stored 0 gives SelectedIndex -1,
                 ' which means no selection.
                 .SelectedIndex = IMCmbIndex(i + 2) - 1
@@ -988,6 +989,7 @@ Partial Public Class slopeshape
     ''' The rows shown change when the grid scrolls, so the buttons follow the first shown row.
     ''' </summary>
     Private Sub FGrid_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles FGrid.Scroll
+        If Not FlagFormShown Then Exit Sub
         TopRowIndex = FGrid.FirstDisplayedScrollingRowIndex
         ListBox1.Visible = False
         For i As Integer = 0 To GetUbound(Btn1, 0)
