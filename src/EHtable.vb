@@ -341,6 +341,7 @@ Public Class EHtable
             Exit Sub
         End If
 
+        ToolTip1.Hide(pict1)
         If e.Button = MouseButtons.Right Then
             PopupLineNO = 照査点検索(X)
             PopupX = SmallX + (X + HEHtable - XX1org) / scaxy

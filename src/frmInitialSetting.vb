@@ -79,6 +79,11 @@ Public Class frmInitialSetting
 				Case System.Windows.Forms.DialogResult.Yes
 					mDraw.DoOpacity(Me)
 					mDraw.外部変数初期化()
+					' The cleared trajectories are wiped from the plot by redrawing the slope, as rock does.
+					If mSimulation.flg(1) = True And mSimulation.flg(2) = True Then
+						mDraw.NewForm.NewForm斜面形状描画()
+						mDraw.NewForm.pict.Refresh()
+					End If
 				Case System.Windows.Forms.DialogResult.No
 					Me.Close()
 					Exit Sub

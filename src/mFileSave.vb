@@ -159,22 +159,22 @@ Module mFileSave
             PrintLine(intFreeNum, "Evlatia3")
             PrintLine(intFreeNum, flg(1))
             PrintLine(intFreeNum, flg(2))
-            For intCount As Integer = 1 To MaxRow
+            For intCount As Integer = 1 To 50
                 PrintLine(intFreeNum, strXYShape(intCount, 1))
             Next intCount
-            For intCount As Integer = 1 To MaxRow
+            For intCount As Integer = 1 To 50
                 PrintLine(intFreeNum, strXYShape(intCount, 2))
             Next intCount
             PrintLine(intFreeNum, Opt12)
-            ' Mu, CL and CmbIndex are written for MaxRow - 1 entries, one fewer than the shape
-            ' rows above.
-            For intCount As Integer = 1 To MaxRow - 1
+            ' The file always holds 50 shape rows and 49 Mu, CL and CmbIndex entries, the offsets the
+            ' loader reads, also in trial mode where MaxRow is smaller.
+            For intCount As Integer = 1 To 49
                 PrintLine(intFreeNum, strMu(intCount))
             Next intCount
-            For intCount As Integer = 1 To MaxRow - 1
+            For intCount As Integer = 1 To 49
                 PrintLine(intFreeNum, strCL(intCount))
             Next intCount
-            For intCount As Integer = 1 To MaxRow - 1
+            For intCount As Integer = 1 To 49
                 PrintLine(intFreeNum, CmbIndex(intCount).ToString)
             Next intCount
             PrintLine(intFreeNum, AA1.ToString)
@@ -335,7 +335,7 @@ Module mFileSave
         My.Computer.FileSystem.CreateDirectory(strAppDataFolderPath)
         Dim strFileName As String = IO.Path.GetFileName(strFilePath)
         Dim strTempFileName As String = strAppDataFolderPath & mInitial.m_strPathSeparatorChar & strFileName
-        My.Computer.FileSystem.CopyFile(strFilePath, strTempFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+        FileIO.FileSystem.CopyFile(strFilePath, strTempFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
         Return strTempFileName
     End Function
 
@@ -355,7 +355,7 @@ Module mFileSave
             bRet = Filesave(m_EvlatiaFilePath)
             If bRet = False Then
                 ' Restores the previous contents only when the write failed.
-                My.Computer.FileSystem.CopyFile(strTempFileName, m_EvlatiaFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
+                FileIO.FileSystem.CopyFile(strTempFileName, m_EvlatiaFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
             End If
             ' The backup is deleted whether or not the save succeeded.
             My.Computer.FileSystem.DeleteFile(strTempFileName)

@@ -31,6 +31,7 @@ Public Class monitor
         Dim k As Integer
         Dim kind As String
         Dim n As Integer = IndicateNO
+        Dim rows(IndexNum(n)) As DataGridViewRow
 
         FlagGridFill = True
         With FGrid
@@ -51,9 +52,12 @@ Public Class monitor
                         kind = Flya(n, k).ToString()
                 End Select
                 ' YYa grows downward from H0, so the height is H0 − YYa. Ba is in radians.
-                .Rows.Add((k * PT).ToString("##0.000"), XXa(n, k).ToString("##0.000"), (H0 - YYa(n, k)).ToString("##0.000"), _
+                rows(k) = New DataGridViewRow()
+                rows(k).CreateCells(FGrid, (k * PT).ToString("##0.000"), XXa(n, k).ToString("##0.000"), (H0 - YYa(n, k)).ToString("##0.000"), _
                           Va(n, k).ToString("##0.000"), (Ba(n, k) * 180 / System.Math.PI).ToString("##0.00"), kind)
             Next k
+            ' One AddRange: adding thousands of rows one by one takes seconds.
+            .Rows.AddRange(rows)
             If b = True And monitorRow >= 1 And monitorRow <= .Rows.Count Then
                 .CurrentCell = .Rows(monitorRow - 1).Cells(0)
                 .FirstDisplayedScrollingRowIndex = monitorRow - 1

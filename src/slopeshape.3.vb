@@ -582,7 +582,7 @@ Partial Public Class slopeshape
         ' only the display text. Column 3 holds a section name and is kept as typed.
         If e.ColumnIndex <> 3 Then
             If e.Value <> "" Then
-                CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = Val(e.Value).ToString("##0.000")
+                If e.Value <> Val(e.Value).ToString("##0.000") Then CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = Val(e.Value).ToString("##0.000")
             Else
                 CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = ""
             End If
@@ -599,7 +599,7 @@ Partial Public Class slopeshape
         ' three-decimal format.
         If e.ColumnIndex <> 0 Then
             If e.Value <> "" Then
-                CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = Val(e.Value).ToString("##0.000")
+                If e.Value <> Val(e.Value).ToString("##0.000") Then CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = Val(e.Value).ToString("##0.000")
             Else
                 CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex).Value = ""
             End If

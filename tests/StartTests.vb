@@ -15,4 +15,33 @@ Public Class StartTests
             Assert.That(f.Controls.Find(b.Name, True), Has.Length.EqualTo(1), b.Name)
         Next
     End Sub
+
+    <Test>
+    Public Sub TrialButtonLeadsThroughTheLimitNoticeToTheMainWindow()
+        Dim forms = Evlatia.My.MyProject.Forms
+        forms.frmPassWord.Show()
+        forms.frmPassWord.btnTrial.PerformClick()
+        Application.DoEvents()
+        Assert.That(mDraw.FlagPassWord, [Is].False)
+        Assert.That(forms.frmLimit.Visible, [Is].True)
+        forms.frmLimit.btnOK.PerformClick()
+        Application.DoEvents()
+        Assert.That(forms.frmMain.Visible, [Is].True)
+        Assert.That(mDraw.MaxRow, [Is].LessThan(50), "trial mode greys rows from MaxRow on")
+    End Sub
+
+    <Test>
+    Public Sub NewProjectClearsWhatWasEntered()
+        Dim f As frmMain = Evlatia.My.MyProject.Forms.frmMain
+        f.Show()
+        f.Text1.Text = "120"
+        mSimulation.flg(0) = True
+        mDraw.strDataName = "斜面A"
+        f.Pic1G.Visible = True : f.Pic1R.Visible = False
+        f.mnuNew.PerformClick()
+        Assert.That(f.Text1.Text, [Is].Empty)
+        Assert.That(mSimulation.flg(0), [Is].False)
+        Assert.That(mDraw.strDataName, [Is].Empty)
+        Assert.That(f.Pic1R.Visible, [Is].True)
+    End Sub
 End Class
