@@ -274,8 +274,10 @@ Public NotInheritable Class W32
             lprc.intRight = lprc.intLeft + CInt(Math.Ceiling(dc.G.MeasureString(lpchText, f.Font, PointF.Empty, sf).Width))
             lprc.intBottom = lprc.intTop + f.Height * lpchText.Split(ChrW(10)).Length
         Else
+            ' DT_EDITCONTROL (&H2000): like an edit control, the first line shows whole in a shorter rectangle.
+            Dim h As Integer = If((dwDTFormat And &H2000) <> 0, Math.Max(lprc.intBottom - lprc.intTop, f.Height), lprc.intBottom - lprc.intTop)
             Using b As New SolidBrush(dc.TextColor)
-                dc.G.DrawString(lpchText, f.Font, b, New RectangleF(lprc.intLeft, lprc.intTop, lprc.intRight - lprc.intLeft, lprc.intBottom - lprc.intTop), sf)
+                dc.G.DrawString(lpchText, f.Font, b, New RectangleF(lprc.intLeft, lprc.intTop, lprc.intRight - lprc.intLeft, h), sf)
             End Using
         End If
         Return lprc.intBottom - lprc.intTop
