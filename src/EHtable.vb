@@ -48,12 +48,16 @@ Public Class EHtable
         ' A new run clears FlagDraw, so the envelope along X is computed again before it is drawn.
         If FlagDraw = False Then Call 跳躍量エネルギー追跡計算()
 
-        ' With no check point set yet, point 1 is placed at the middle of the profile.
+        ' With no check point set yet, point 1 is placed at the middle of the profile. Points
+        ' already set get their Y, angle and length again, as the envelope h1 may be new.
         If FlagNewEHtable Then
             FlagNewEHtable = False
             FlagTH(1) = 0
             照査点位置設定(1, (X1(1) + X1(NP)) / 2)
         End If
+        For k As Integer = 1 To 3
+            If FlagtestLine(k) Then 照査点位置設定(k, Xck(k))
+        Next k
 
         FlagComboClick = False
         With Combo1
