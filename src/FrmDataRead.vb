@@ -104,8 +104,8 @@ Public Class frmDataRead
                         End If
                     End If
                 Next
-                ' 見出し 2 行の後、NO, 区分, 平均値/標準偏差 ×4, 線色番号, 線色名
-                For k = 0 To 23
+                ' 空行（Input では空の 1 項目）と見出し 2 行の後、NO, 区分, 平均値/標準偏差 ×4, 線色番号, 線色名
+                For k = 0 To 24
                     Input(fn, strData(k Mod 12))
                 Next
                 For k = 0 To 9

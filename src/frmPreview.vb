@@ -84,6 +84,8 @@ Public Class frmPreview
         End If
 
         FlagfrmPreviewOnceLoad = True
+        ' Mono lays a tool-strip text box out at the width of its text, none while it is empty.
+        txtPageNum.TextBox.MinimumSize = New Size(100, 0)
 
         ' This keeps ComboScale_SelectedIndexChanged from applying a zoom while the list is filled
         ' and SelectedIndex is set, before the document is attached. It is cleared at the end of

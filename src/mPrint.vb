@@ -60,12 +60,12 @@ Module mPrint
     Public startGyosu As Integer
     Public Gyosu As Integer
     Public tmpGyosu As Integer
-    Public m_MargineTop As Integer
-    Public m_MargineLeft As Integer
-    Public m_MargineRight As Integer
-    Public m_MargineBottom As Integer
-    Public m_PaperWidth As Integer
-    Public m_PaperHeight As Integer
+    Public m_MargineTop As Integer = 15
+    Public m_MargineLeft As Integer = 20
+    Public m_MargineRight As Integer = 10
+    Public m_MargineBottom As Integer = 10
+    Public m_PaperWidth As Integer = A4Yoko
+    Public m_PaperHeight As Integer = A4Tate
     Public m_PaperLandscape As Boolean
     Public m_PrinterName As String
     ''' <summary>
@@ -273,8 +273,10 @@ Module mPrint
         ' update.
         System.Windows.Forms.Application.DoEvents()
 
+        ' Only the tool bar: Mono's PrintPreviewControl, repainted while it is still making its
+        ' pages, starts making them again inside this page.
         If m_OutPutSelect = OutPutSelect.MM_Preview Then
-            frmPreview.Refresh()
+            frmPreview.ToolStrip1.Refresh()
         End If
 
         ' Pixel page units plus CPrintPointToPixel = DpiY / 72 (600 dpi gives 8.333 px per point)

@@ -16,7 +16,7 @@ Partial Public Class slopeshape
     Dim tmpstrMu(49) As String
     Dim tmpstrCL(49) As String
     Dim Flagold(2) As Boolean
-    Public ListSelectedIndex(50) As Integer
+    Public ListSelectedIndex(51) As Integer     ' 行 1～49 の区分。FGrid_KeyDown の Enter は MaxRow + 1 まで書く
     Public Combo2(9) As ComboBox
 
     Friend WithEvents FGrid1 As System.Windows.Forms.DataGridView

@@ -104,6 +104,7 @@ Partial Public Class slopeshape
                 End With
 
                 Dim tmpStr(10) As String
+                tmpStr(0) = ""
                 tmpStr(1) = "黒色"
                 tmpStr(2) = "青色"
                 tmpStr(3) = "桃色"
@@ -521,7 +522,7 @@ Partial Public Class slopeshape
                 Dim tmpPara As Integer = Combo2(i).SelectedIndex + 1
                 ' Each line holds the nine parameter cells and the line colour number,
                 ' SelectedIndex + 1.
-                WriteLine(fn, .Item(0, i).Value, .Item(1, i).Value, .Item(2, i).Value, .Item(3, i).Value, .Item(4, i).Value, .Item(5, i).Value, .Item(6, i).Value, .Item(7, i).Value, .Item(8, i).Value, tmpPara)
+                WriteLine(fn, .Item(0, i).Value & "", .Item(1, i).Value & "", .Item(2, i).Value & "", .Item(3, i).Value & "", .Item(4, i).Value & "", .Item(5, i).Value & "", .Item(6, i).Value & "", .Item(7, i).Value & "", .Item(8, i).Value & "", tmpPara)
             Next
         End With
         FileClose(fn)

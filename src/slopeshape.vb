@@ -990,7 +990,7 @@ Partial Public Class slopeshape
     ''' </summary>
     Private Sub FGrid_Scroll(ByVal sender As Object, ByVal e As System.Windows.Forms.ScrollEventArgs) Handles FGrid.Scroll
         If Not FlagFormShown Then Exit Sub
-        TopRowIndex = FGrid.FirstDisplayedScrollingRowIndex
+        TopRowIndex = FGrid.HitTest(FGrid.RowHeadersWidth + 1, FGrid.ColumnHeadersHeight + 1).RowIndex
         ListBox1.Visible = False
         For i As Integer = 0 To GetUbound(Btn1, 0)
             Btn1(i).Visible = True

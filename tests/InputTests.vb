@@ -5,8 +5,7 @@ Public Class InputTests
     <Test>
     Public Sub InitialSettingsOkStoresTheValuesAndTheStep()
         Dim forms = Evlatia.My.MyProject.Forms
-        forms.frmMain.Show()
-        forms.frmMain.mnuNew.PerformClick()
+        Project.NewProject()
         Dim d As frmInitialSetting = forms.frmInitialSetting
         d.Show()
         d.Text1.Text = "斜面A" : d.Text2.Text = "検討1" : d.Text3.Text = "注記"
@@ -21,13 +20,12 @@ Public Class InputTests
     <Test>
     Public Sub InitialSettingsRefuseAZeroAirResistance()
         Dim forms = Evlatia.My.MyProject.Forms
-        forms.frmMain.Show()
-        forms.frmMain.mnuNew.PerformClick()
+        Project.NewProject()
         mDraw.Ak = 0.01
         Dim d As frmInitialSetting = forms.frmInitialSetting
         d.Show()
         d.Text4.Text = "30" : d.Text5.Text = "0.5" : d.Text6.Text = "0"
-        Using boxes As New MessageBoxes
+        Using boxes As New Dialogs
             d.btnOK.PerformClick()
             Assert.That(boxes.Texts, Has.Count.EqualTo(1))
         End Using

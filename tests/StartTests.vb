@@ -38,7 +38,7 @@ Public Class StartTests
         mSimulation.flg(0) = True
         mDraw.strDataName = "斜面A"
         f.Pic1G.Visible = True : f.Pic1R.Visible = False
-        f.mnuNew.PerformClick()
+        Project.NewProject()
         Assert.That(f.Text1.Text, [Is].Empty)
         Assert.That(mSimulation.flg(0), [Is].False)
         Assert.That(mDraw.strDataName, [Is].Empty)

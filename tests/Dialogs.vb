@@ -1,0 +1,45 @@
+Imports System.Reflection
+
+''' <summary>
+''' Answers the modal boxes the program shows while a test runs: message boxes get the given answer
+''' and their texts are kept; file dialogs take the name the program put in them (Open/Save).
+''' Mono's dialogs are forms of their own, so a timer finds them inside their modal loops.
+''' </summary>
+Friend Class Dialogs
+    Implements IDisposable
+
+    Public ReadOnly Texts As New List(Of String)
+    Private ReadOnly Answer As DialogResult
+    Private WithEvents Poll As New Timer With {.Interval = 30}
+
+    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+        Me.Answer = answer
+        Poll.Start()
+    End Sub
+
+    Private Sub Poll_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles Poll.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            If Not f.Visible Then Continue For
+            If f.GetType().Name = "MessageBoxForm" Then
+                Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = Answer
+            ElseIf f.Modal Then
+                Dim b As Button = FindButton(f)
+                If b IsNot Nothing Then b.PerformClick()
+            End If
+        Next
+    End Sub
+
+    Private Shared Function FindButton(ByVal c As Control) As Button
+        For Each k As Control In c.Controls
+            If TypeOf k Is Button AndAlso k.Visible AndAlso {"&Open", "Open", "&Save", "Save"}.Contains(k.Text) Then Return CType(k, Button)
+            Dim b As Button = FindButton(k)
+            If b IsNot Nothing Then Return b
+        Next
+        Return Nothing
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Poll.Dispose()
+    End Sub
+End Class

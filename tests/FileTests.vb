@@ -1,0 +1,52 @@
+''' <summary>Project files (.frs): 開く, 上書き保存, 名前を付けて保存.</summary>
+<TestFixture>
+Public Class FileTests
+
+    <Test>
+    Public Sub SavedProjectOpensAgainIntoEqualValues()
+        Dim f As frmMain = Evlatia.My.MyProject.Forms.frmMain
+        Dim path As String
+        Using New Dialogs()
+            path = Project.Open()
+            mDraw.strTitle = "題名B"
+            f.mnuSave.PerformClick()
+            mFileSave.m_EvlatiaFileName = "u.frs"
+            f.mnuSaveAs.PerformClick()
+        End Using
+        Dim copy As String = IO.Path.Combine(IO.Path.GetDirectoryName(path), "u.frs")
+        Assert.That(IO.File.ReadAllLines(copy), [Is].EqualTo(IO.File.ReadAllLines(path)))
+        Dim name As String = mDraw.strDataName, x4 As String = mDraw.strXYShape(4, 1), para As String = mDraw.ParaMatrix(3, 2), xck As Single = mDraw.Xck(1)
+        mDraw.strTitle = "" : mDraw.strDataName = "" : mDraw.strXYShape(4, 1) = ""
+        Using New Dialogs()
+            Project.OpenFile(copy)
+        End Using
+        Assert.That(mDraw.strTitle, [Is].EqualTo("題名B"))
+        Assert.That(mDraw.strDataName, [Is].EqualTo(name).And.EqualTo("テスト斜面"))
+        Assert.That(mDraw.strXYShape(4, 1), [Is].EqualTo(x4))
+        Assert.That(mDraw.ParaMatrix(3, 2), [Is].EqualTo(para))
+        Assert.That(mDraw.Xck(1), [Is].EqualTo(xck))
+        Assert.That(mDraw.NP, [Is].EqualTo(5))
+        Assert.That(mSimulation.Flag0, [Is].True, "a complete project is run again after open")
+    End Sub
+
+    <Test>
+    Public Sub FileOfANewerVersionIsRefused()
+        Evlatia.My.MyProject.Forms.frmMain.Show()
+        mDraw.strTitle = "keep"
+        Using boxes As New Dialogs()
+            Project.Open(Project.Line(2, "Ver2.10.11"))
+            Assert.That(boxes.Texts, Has.Count.EqualTo(1))
+        End Using
+        Assert.That(mDraw.strTitle, [Is].EqualTo("keep"))
+        Assert.That(mSimulation.flg(0), [Is].False)
+    End Sub
+
+    <Test>
+    Public Sub TrialModeOpensATrialCountOf80()
+        Using New Dialogs()
+            Project.Open(Project.Line(375, "300"))
+        End Using
+        Assert.That(Evlatia.My.MyProject.Forms.frmMain.Text1.Text, [Is].EqualTo("80"))
+        Assert.That(mSimulation.Ns, [Is].EqualTo(80))
+    End Sub
+End Class
