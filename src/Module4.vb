@@ -1139,7 +1139,7 @@ Module Module4
             '尖度 A4 検定
             P2 = 3 * (tempN - 1) / (tempN + 1)
             T2 = 24.0 * tempN * (tempN - 2.0) * (tempN - 3.0) / ((tempN + 1.0) ^ 2 * (tempN + 3.0) * (tempN + 5.0))
-            P3 = Math.Abs(b2 - P2) / Math.Sqrt(T2)
+            P3 = (b2 - P2) / Math.Sqrt(T2)
             U2 = 6.0 * (tempN ^ 2 - 5.0 * tempN + 2.0) / ((tempN + 7.0) * (tempN + 9.0)) * Math.Sqrt(6.0 * (tempN + 3.0) * (tempN + 5.0) / (tempN * (tempN - 2.0) * (tempN - 3.0)))
             T3 = 6 + 8 / U2 * (2 / U2 + Math.Sqrt(1 + (2 / U2) ^ 2))
             Bp = (1 - 2 / T3) / (1 + P3 * Math.Sqrt(2 / (T3 - 4)))
@@ -1271,7 +1271,7 @@ Module Module4
             '尖度 A4 検定
             P2 = 3 * (tempN - 1) / (tempN + 1)
             T2 = 24.0 * tempN * (tempN - 2.0) * (tempN - 3.0) / ((tempN + 1.0) ^ 2 * (tempN + 3.0) * (tempN + 5.0))
-            P3 = Math.Abs(b2 - P2) / Math.Sqrt(T2)
+            P3 = (b2 - P2) / Math.Sqrt(T2)
             U2 = 6.0 * (tempN ^ 2 - 5.0 * tempN + 2.0) / ((tempN + 7.0) * (tempN + 9.0)) * Math.Sqrt(6.0 * (tempN + 3.0) * (tempN + 5.0) / (tempN * (tempN - 2.0) * (tempN - 3.0)))
             T3 = 6 + 8 / U2 * (2 / U2 + Math.Sqrt(1 + (2 / U2) ^ 2))
             Bp = (1 - 2 / T3) / (1 + P3 * Math.Sqrt(2 / (T3 - 4)))

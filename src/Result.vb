@@ -114,9 +114,9 @@ Public Class Result
             .Visible = False
             .Rows.Clear() '既存データをクリア
             ' RowTemplate.Height must be set before RowCount creates the rows, since new rows take
-            ' their height from the template. The value 18 replaces the 21 set in
-            ' InitializeComponent.
-            .RowTemplate.Height = 18
+            ' their height from the template. The value 19 replaces the 21 set in
+            ' InitializeComponent; at 18 Mono draws no cell text that holds Japanese characters.
+            .RowTemplate.Height = 19
             ' The selection colours equal the normal colours, so selecting a cell shows no
             ' highlight. Together with the focus part removed in FGrid_CellPainting, the table
             ' looks static.
@@ -174,8 +174,8 @@ Public Class Result
             ' giving 60 + 120 + 400 + 151 = 731. Changing the width of column 3, 4 or 5 alone
             ' would not be reflected here.
             .Width = CInt(.Columns(0).Width + .Columns(1).Width + .Columns(2).Width * 4 + .Columns(6).Width) 'デフォルト幅
-            ' The sum is 42 rows of 18 px, plus the two 3 px separators, plus 3: 67 + 756 + 6 + 3
-            ' = 832. Result_Resize uses this as the grid height whenever the form has that much
+            ' The sum is 42 rows of 19 px, plus the two 3 px separators, plus 3: 67 + 798 + 6 + 3
+            ' = 874. Result_Resize uses this as the grid height whenever the form has that much
             ' room.
             FGridHeight = .ColumnHeadersHeight + .RowTemplate.Height * 42 + .Rows(14).Height * 2 + 3 'デフォルト高
             '上二つによるデフォルトサイズになるのは２０文字の場合
@@ -837,7 +837,7 @@ Public Class Result
             e.Handled = True
 
         ElseIf e.ColumnIndex = 6 And e.RowIndex >= 0 And e.RowIndex <= 9 Then
-            ' The chart spans rows 0-9, which is 180 px at 18 px per row. The full height goes to
+            ' The chart spans rows 0-9, which is 190 px at 19 px per row. The full height goes to
             ' DrawFGridChart; the height is reduced by 1 only afterwards, for the bottom border.
             Dim r0 As Rectangle = DGV.GetCellDisplayRectangle(6, e.RowIndex, False)
             Dim r1 As New Rectangle
@@ -1234,7 +1234,7 @@ Public Class Result
                 End If
 
                 ' The grid gets the smaller of FGridHeight and the room below FGrid.Top. For
-                ' example, MaxScaleHeight 700 and Top 50 give 650 instead of 832.
+                ' example, MaxScaleHeight 700 and Top 50 give 650 instead of 874.
                 If FGridHeight < MaxScaleHeight - FGrid.Top Then
                     FGrid.Height = FGridHeight
                 Else
@@ -1893,6 +1893,8 @@ Public Class Result
     Private Sub 結果一覧表印刷_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 結果一覧表印刷.Click
         m_EnumPreviewCaller = EnumPreviewCaller.MM_Result
         frmPreview.ShowDialog(Me)
+        ' The main window's 印刷 does not set the caller, so it is put back for the full report.
+        m_EnumPreviewCaller = EnumPreviewCaller.MM_frmMain
     End Sub
 
     Private Sub PrintDocument1_PrintPage(ByVal sender As System.Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs)

@@ -419,26 +419,26 @@ Partial Public Class table
 				fn = FreeFile()
 				'   ファイルを開く
 				FileOpen(fn, FileName, OpenMode.Output)
-				' Opt89 writes every rock. Otherwise only the rocks listed in FlyNO are written,
-				' still numbered from 0.
+				' Opt89 writes every crossing rock. Otherwise only the rocks listed in FlyNO are
+				' written. Both lists are filled from index 1, as the grid rows are numbered.
 				If Opt89 Then
 					With FGrid
-						WriteLine(fn, "照査位置:X=" & Xck(TableNO) & "(m)")
+						WriteLine(fn, "照査位置:X=" & tXck(TableNO) & "(m)")
 						WriteLine(fn, "分析対象･･･全落石運動")
 						' WriteLine separates fields with commas and puts quotes around strings.
 						WriteLine(fn, "NO", .Columns(0).HeaderText, .Columns(1).HeaderText, .Columns(2).HeaderText, .Columns(3).HeaderText, .Columns(4).HeaderText, .Columns(5).HeaderText, .Columns(6).HeaderText, .Columns(7).HeaderText)
-						For i = 0 To DataNum - 1
+						For i = 1 To DataNum
 							WriteLine(fn, i, sXXck(i).ToString("##0.00"), La(i).ToString("##0.000"), SH(i).ToString("##0.000"), sD(i).ToString("##0.000"), sV(i).ToString("##0.000"), sE(i).ToString("##0.000"), sB(i).ToString("##0.000"))
 
 						Next i
 					End With
 				Else
 					With FGrid
-						WriteLine(fn, "照査位置:X=" & Xck(TableNO) & "(m)")
+						WriteLine(fn, "照査位置:X=" & tXck(TableNO) & "(m)")
 						WriteLine(fn, "分析対象･･･飛行運動のみ")
 						WriteLine(fn, "NO", .Columns(0).HeaderText, .Columns(1).HeaderText, .Columns(2).HeaderText, .Columns(3).HeaderText, .Columns(4).HeaderText, .Columns(5).HeaderText, .Columns(6).HeaderText, .Columns(7).HeaderText)
 
-						For i = 0 To FNs - 1
+						For i = 1 To FNs
 							WriteLine(fn, i, sXXck(FlyNO(i)).ToString("##0.00"), La(FlyNO(i)).ToString("##0.000"), SH(FlyNO(i)).ToString("##0.000"), sD(FlyNO(i)).ToString("##0.000"), sV(FlyNO(i)).ToString("##0.000"), sE(FlyNO(i)).ToString("##0.000"), sB(FlyNO(i)).ToString("##0.000"))
 						Next i
 					End With

@@ -301,6 +301,9 @@ Public Class frmPreview
                     m_FlagPrint(i) = False
                 Next
 
+                ' Mono's PrintPreviewControl leaves its preview controller on the document, so the
+                ' pages would go back into the preview instead of to the printer.
+                Me.PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
                 Me.PrintDocument1.Print()
 
             End If

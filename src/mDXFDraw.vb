@@ -304,10 +304,10 @@ Module mDXFDraw
             SN = 0
             For i = 1 To 3
                 On Error Resume Next
-                ' A check line is drawn only when its end x differs from its start x, that is when
-                ' L*Sin(theta) is not 0. An error while reading these arrays leaves Err set, so
-                ' that point is skipped.
-                If Xck(tLineNO(i)) <> Xck(tLineNO(i)) + L(tLineNO(i)) * Math.Sin((LineTH(tLineNO(i)))) Then
+                ' A check line is drawn when it is set (a vertical one too, whose end x equals its
+                ' start x). An error while reading these arrays leaves Err set, so that point is
+                ' skipped.
+                If FlagtestLine(tLineNO(i)) Then
                     If Err.Number = 0 Then
                         X11(i, 1) = Xck(tLineNO(i))
                         ' Y values are flipped with H0 - y so that larger y in the simulation

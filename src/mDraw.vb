@@ -239,7 +239,7 @@ Module mDraw
         System.Array.Clear(strXYShape, 0, strXYShape.Length)
         System.Array.Clear(strMu, 0, strMu.Length)
         System.Array.Clear(strCL, 0, strCL.Length)
-        System.Array.Clear(CmbIndex, 0, CmbIndex.Length)
+        For k As Integer = 0 To CmbIndex.Length - 1 : CmbIndex(k) = -1 : Next   ' -1 = 区分なし
         System.Array.Clear(ParaName, 0, ParaName.Length)
         System.Array.Clear(ParaMatrix, 0, ParaMatrix.Length)
         System.Array.Clear(IMCmbIndex, 0, IMCmbIndex.Length)
@@ -1464,6 +1464,13 @@ Module mDraw
         OptD7 = 0
         ' Number of bins used when Opt67 is not 1.
         histDiv = 8
+        ' Candidate bin widths for 分割数設定, ascending in 1-2-5 steps from 0.001 (the relation
+        ' charts label steps of 0.01 and below with three decimals); each start is a multiple of
+        ' its own width.
+        For ComboIndex = 0 To 63
+            STW(ComboIndex) = CSng({1, 2, 5}(ComboIndex Mod 3) * 10 ^ (ComboIndex \ 3 - 3))
+            ST(ComboIndex) = STW(ComboIndex)
+        Next
 
         Opt56 = True
         Opt67 = 1

@@ -268,6 +268,15 @@ Module mPrint
 
         Dim hDC As Graphics
         hDC = e.Graphics
+        ' Mono's printer Graphics (libgdiplus on cairo) misplaces and misscales text in pixel units,
+        ' so a printed page is drawn on a bitmap at the printer's resolution, then printed whole.
+        Dim pageImage As Bitmap = Nothing
+        If m_OutPutSelect = OutPutSelect.MM_Print Then
+            pageImage = New Bitmap(CInt(e.PageBounds.Width * hDC.DpiX / 100), CInt(e.PageBounds.Height * hDC.DpiY / 100))
+            pageImage.SetResolution(hDC.DpiX, hDC.DpiY)
+            hDC = Graphics.FromImage(pageImage)
+            hDC.Clear(Color.White)
+        End If
 
         ' Lets pending window messages run between pages, so the progress bar and preview can
         ' update.
@@ -300,9 +309,9 @@ Module mPrint
             ' actually gets drawn.
             m_ArrayIndex = 1
 
-            ' Preview and print produce the full report; any other mode gives the one-page
-            ' summary.
-            If m_OutPutSelect = OutPutSelect.MM_Preview Or m_OutPutSelect = OutPutSelect.MM_Print Then
+            ' Preview and print produce the full report; any other mode, and printing from the
+            ' preview that Result opened, gives the one-page summary.
+            If m_OutPutSelect = OutPutSelect.MM_Preview Or (m_OutPutSelect = OutPutSelect.MM_Print And m_EnumPreviewCaller = EnumPreviewCaller.MM_frmMain) Then
                 PrintPreview(e)
             Else
                 ResultPreview(e)
@@ -311,6 +320,12 @@ Module mPrint
             W32.ReleaseHdc(m_pHDC)
 
             m_pHDC = 0
+
+            If Not pageImage Is Nothing Then
+                e.Graphics.DrawImage(pageImage, e.PageBounds)
+                hDC.Dispose()
+                pageImage.Dispose()
+            End If
 
         Catch ex As Exception
 
@@ -422,6 +437,9 @@ Module mPrint
         frmPreview.txtPageNum.Text = "1/" & m_TotalPageNum.ToString
 
         DrawMargine(e)
+        If IsFormShown("frmProgressBar") Then
+            frmProgressBar.Close()
+        End If
         e.HasMorePages = False
 
     End Sub

@@ -1372,8 +1372,8 @@ Module mSimulation
                 If n Mod 2 = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
-                ' Restoring happens only when the run did not set reachedEnd. The steps taken on
-                ' the virtual cell are dropped by resetting stepNo to savedStep.
+                ' The real last cell is restored after every run that extended it; only a run that
+                ' did not set reachedEnd also drops the steps taken on the virtual cell.
                 If reachedEnd = False Then
                     If virtualEnd = True Then
                         'restore the real last cell
@@ -1398,6 +1398,10 @@ Module mSimulation
                     ' failCount counts runs that set reachedEnd, either past the virtual extension
                     ' or against an upward-vertical last cell.
                     failCount += 1
+                    If virtualEnd = True Then
+                        x(NP) = savedLastX : y(NP) = savedLastY
+                        edgeX(NP - 1) = savedEdgeX : edgeY(NP - 1) = savedEdgeY
+                    End If
                 End If
                 ' La holds the x of the step before the final point.
                 La(n) = XXa(n, stepNo - 1)

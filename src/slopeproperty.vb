@@ -31,13 +31,13 @@ Public Class slopeproperty
         Dim xTitles() As String = {"h(跳躍量)m", "V(線速度)m/s", "Q(エネルギー)KJ"}
         Dim steps() As Single = {QDV, QVV, QEV}
         Dim values()() As Single = {QD, QV, QE}
-        Using f As New Font("ＭＳ 明朝", 9), dotPen As New Pen(Color.Gray)
+        Using f As New Font("ＭＳ 明朝", 9), dotPen As New Pen(Color.Gray), sfC As New StringFormat With {.Alignment = StringAlignment.Center}
             dotPen.DashStyle = Drawing2D.DashStyle.Dot
             For b As Integer = 0 To 2
                 Dim left As Integer = BoxLeft(b)
                 g.DrawString(titles(b), f, Brushes.Black, left + BoxW \ 2 - 20, 4)
                 g.DrawString(xTitles(b), f, Brushes.Black, left + BoxW \ 2 - 40, 20)
-                g.DrawString("落下高H(m)", f, Brushes.Black, left - 66, BoxTop + BoxH \ 2)
+                g.DrawString("落" & vbLf & "下" & vbLf & "高" & vbLf & "H" & vbLf & "(m)", f, Brushes.Black, New RectangleF(left - 64, BoxTop + BoxH \ 2 - 40, 30, 90), sfC)
                 For i As Integer = 0 To 10
                     Dim yy As Integer = BoxTop + BoxH * i \ 10
                     If i > 0 And i < 10 Then g.DrawLine(dotPen, left, yy, left + BoxW, yy)

@@ -126,10 +126,11 @@ Partial Public Class table
 
                         With Picture3
                             .Top = (6250 - temp1) * SCY1 / 15
-                            ' On larger screens the list has a fixed height of 280 and VScroll3
-                            ' stays hidden.
-                            .Height = 280
-                            .Width = Frame1(0).Left + Frame1(0).Width - .Left
+                            ' On larger screens the list is as large as the panel it shows (819 x
+                            ' 280 in the designer, more where the font scales the form) and
+                            ' VScroll3 stays hidden.
+                            .Height = Picture2(0).Height
+                            .Width = Picture2(0).Width
                         End With
                         Picture2(0).Left = 28
                     End If
@@ -202,8 +203,8 @@ Partial Public Class table
 
                         With Picture4
                             .Top = (6250 - temp1) * SCY1 / 15
-                            .Height = 280
-                            .Width = Frame1(1).Left + Frame1(1).Width - .Left
+                            .Height = Picture2(1).Height
+                            .Width = Picture2(1).Width
                         End With
                         Picture2(1).Left = 28
                     End If
@@ -275,8 +276,8 @@ Partial Public Class table
 
                         With Picture5
                             .Top = (6250 - temp1) * SCY1 / 15
-                            .Height = 280
-                            .Width = Frame1(2).Left + Frame1(2).Width - .Left
+                            .Height = Picture2(2).Height
+                            .Width = Picture2(2).Width
                         End With
 
                         Picture2(2).Left = 28

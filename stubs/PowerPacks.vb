@@ -7,6 +7,7 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
         Public Property BorderWidth As Integer = 1
         Public Property BorderColor As Color = SystemColors.WindowText
         Friend MustOverride Sub Draw(ByVal g As Graphics, ByVal origin As Point)
+        Friend MustOverride Sub Scale(ByVal f As SizeF)
     End Class
 
     Public Class LineShape
@@ -20,6 +21,9 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
                 g.DrawLine(p, X1 + origin.X, Y1 + origin.Y, X2 + origin.X, Y2 + origin.Y)
             End Using
         End Sub
+        Friend Overrides Sub Scale(ByVal f As SizeF)
+            X1 = CInt(X1 * f.Width) : X2 = CInt(X2 * f.Width) : Y1 = CInt(Y1 * f.Height) : Y2 = CInt(Y2 * f.Height)
+        End Sub
     End Class
 
     Public Class RectangleShape
@@ -30,6 +34,10 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
             Using p As New Pen(BorderColor, BorderWidth)
                 g.DrawRectangle(p, Location.X + origin.X, Location.Y + origin.Y, Size.Width, Size.Height)
             End Using
+        End Sub
+        Friend Overrides Sub Scale(ByVal f As SizeF)
+            Location = New Point(CInt(Location.X * f.Width), CInt(Location.Y * f.Height))
+            Size = New Size(CInt(Size.Width * f.Width), CInt(Size.Height * f.Height))
         End Sub
     End Class
 
@@ -49,6 +57,14 @@ Namespace Global.Microsoft.VisualBasic.PowerPacks
             hooked = Parent
             If hooked IsNot Nothing Then AddHandler hooked.Paint, AddressOf ParentPaint
             MyBase.Visible = False
+        End Sub
+
+        ' Autoscaling moves the parent's controls; the shapes follow them.
+        Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+            MyBase.ScaleControl(factor, specified)
+            For Each s As Shape In Shapes
+                s.Scale(factor)
+            Next
         End Sub
 
         Private Sub ParentPaint(ByVal sender As Object, ByVal e As PaintEventArgs)

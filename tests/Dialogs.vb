@@ -2,7 +2,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the modal boxes the program shows while a test runs: message boxes get the given answer
-''' and their texts are kept; file dialogs take the name the program put in them (Open/Save).
+''' and their texts are kept; file dialogs take the name the program put in them (Open/Save); the program's notices are closed.
 ''' Mono's dialogs are forms of their own, so a timer finds them inside their modal loops.
 ''' </summary>
 Friend Class Dialogs
@@ -32,7 +32,7 @@ Friend Class Dialogs
 
     Private Shared Function FindButton(ByVal c As Control) As Button
         For Each k As Control In c.Controls
-            If TypeOf k Is Button AndAlso k.Visible AndAlso {"&Open", "Open", "&Save", "Save"}.Contains(k.Text) Then Return CType(k, Button)
+            If TypeOf k Is Button AndAlso k.Visible AndAlso {"&Open", "Open", "&Save", "Save", "閉じる"}.Contains(k.Text) Then Return CType(k, Button)
             Dim b As Button = FindButton(k)
             If b IsNot Nothing Then Return b
         Next
