@@ -2,7 +2,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Answers the modal boxes the program shows while a test runs: message boxes get the given answer
-''' and their texts are kept; file dialogs take the name the program put in them (Open/Save); the program's notices are closed.
+''' and their texts are kept; file dialogs take the name the program put in them (Open/Save); the
+''' program's own modal forms get the given buttons pressed (閉じる unless told otherwise).
 ''' Mono's dialogs are forms of their own, so a timer finds them inside their modal loops.
 ''' </summary>
 Friend Class Dialogs
@@ -10,10 +11,14 @@ Friend Class Dialogs
 
     Public ReadOnly Texts As New List(Of String)
     Private ReadOnly Answer As DialogResult
+    Private ReadOnly Presses() As String
+    ''' <summary>A path typed into the next file dialog, as a user picks a file.</summary>
+    Public FileName As String
     Private WithEvents Poll As New Timer With {.Interval = 30}
 
-    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal presses() As String = Nothing)
         Me.Answer = answer
+        Me.Presses = If(presses, {"閉じる"}).Concat({"&Open", "Open", "&Save", "Save"}).ToArray()
         Poll.Start()
     End Sub
 
@@ -25,14 +30,17 @@ Friend Class Dialogs
                 f.DialogResult = Answer
             ElseIf f.Modal Then
                 Dim b As Button = FindButton(f)
-                If b IsNot Nothing Then b.PerformClick()
+                Dim name As ComboBox = f.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
+                If FileName IsNot Nothing AndAlso name IsNot Nothing Then name.Text = FileName : FileName = Nothing
+                ' Pressed after this tick returns, so a dialog the press opens is answered too.
+                If b IsNot Nothing Then f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
             End If
         Next
     End Sub
 
-    Private Shared Function FindButton(ByVal c As Control) As Button
+    Private Function FindButton(ByVal c As Control) As Button
         For Each k As Control In c.Controls
-            If TypeOf k Is Button AndAlso k.Visible AndAlso {"&Open", "Open", "&Save", "Save", "閉じる"}.Contains(k.Text) Then Return CType(k, Button)
+            If TypeOf k Is Button AndAlso k.Visible AndAlso k.Enabled AndAlso Presses.Contains(k.Text) Then Return CType(k, Button)
             Dim b As Button = FindButton(k)
             If b IsNot Nothing Then Return b
         Next
