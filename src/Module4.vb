@@ -1010,9 +1010,9 @@ Module Module4
                 End If
 
                 If Flya(i, m1) = 1 Then
-                    MotionState(2) = MotionState(2) + 1
-                ElseIf Flya(i, m1) = 2 Then
                     MotionState(3) = MotionState(3) + 1
+                ElseIf Flya(i, m1) = 2 Then
+                    MotionState(2) = MotionState(2) + 1
                 Else
                     MotionState(1) = MotionState(1) + 1
                 End If

@@ -305,6 +305,7 @@ Public NotInheritable Class W32
     Public Shared Function SendMessage(ByVal hWnd As Integer, ByVal MSG As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
         If MSG <> &H115 Or (wParam <> 2 And wParam <> 3) Then Return 0
         Dim bar As ScrollBar = CType(GetType(PrintPreviewControl).GetField("vbar", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Control.FromHandle(New IntPtr(hWnd))), ScrollBar)
+        If Not bar.Visible Then Return 0
         bar.Value = Math.Max(bar.Minimum, Math.Min(bar.Maximum - bar.LargeChange + 1, bar.Value + If(wParam = 3, 1, -1) * bar.LargeChange))
         Return 0
     End Function
