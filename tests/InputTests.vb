@@ -34,4 +34,25 @@ Public Class InputTests
         Assert.That(d.Visible, [Is].True)
         d.Close()
     End Sub
+
+    <Test>
+    Public Sub AnalysisSettingsOkStoresTheSettingsAndTheCriticalValue()
+        Using New Dialogs()
+            Project.Open()
+        End Using
+        Dim d As frmAnalysisSetting = Evlatia.My.MyProject.Forms.frmAnalysisSetting
+        d.Show()
+        d.Option11.Checked = True                       ' 正規分布
+        d.Combo1.SelectedIndex = 6                      ' 99 %
+        d.Option41.Checked = True : d.Text1.Text = "10" ' 10 bins
+        d.Option51.Checked = True : d.Option61.Checked = True
+        d.btnOK.PerformClick()
+        Assert.That(mSimulation.OptANL, [Is].EqualTo(2))
+        Assert.That(Module4.strProb, [Is].EqualTo("99"))
+        Assert.That(Module4.ProbX, [Is].EqualTo(2.326348).Within(0.00001))
+        Assert.That(Module4.CMBListIndex, [Is].EqualTo(6))
+        Assert.That({mSimulation.Opt67, Module4.histDiv}, [Is].EqualTo({0, 10}))
+        Assert.That({mSimulation.OptDA, mSimulation.OptAB}, [Is].EqualTo({False, False}))
+        Assert.That(Module4.sngDV, [Is].EqualTo(1.035!), "Anderson-Darling at 1 %")
+    End Sub
 End Class

@@ -2,11 +2,11 @@
 <TestFixture>
 Public Class TerrainTests
 
-    Private Shared ReadOnly Xs() As String = {"0", "20", "40", "60", "80"}
-    Private Shared ReadOnly Ys() As String = {"30", "20", "10", "5", "0"}
+    Friend Shared ReadOnly Xs() As String = {"0", "20", "40", "60", "80"}
+    Friend Shared ReadOnly Ys() As String = {"30", "20", "10", "5", "0"}
 
     ''' <summary>A new project, 地形条件 opened from the main window, a 5-point slope and one parameter set typed in.</summary>
-    Private Shared Function TypeSlope(ByVal xs() As String, ByVal ys() As String) As slopeshape
+    Friend Shared Function TypeSlope(ByVal xs() As String, ByVal ys() As String) As slopeshape
         Project.NewProject()
         Evlatia.My.MyProject.Forms.frmMain.地形条件.PerformClick()
         Dim s As slopeshape = Evlatia.My.MyProject.Forms.slopeshape
