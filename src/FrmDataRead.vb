@@ -59,6 +59,7 @@ Public Class frmDataRead
         End If
         With tmpdlgopen
             .InitialDirectory = m_SlopeShapeFolderPath
+            .FileName = m_SlopeShapeFileName
             .Filter = "CSVファイル(*.csv)|*.csv|すべてのファイル(*.*)|*.*"
             .FilterIndex = 1
             .Title = "CSVファイルを開く"

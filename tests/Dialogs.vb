@@ -12,8 +12,6 @@ Friend Class Dialogs
     Public ReadOnly Texts As New List(Of String)
     Private ReadOnly Answer As DialogResult
     Private ReadOnly Presses() As String
-    ''' <summary>A path typed into the next file dialog, as a user picks a file.</summary>
-    Public FileName As String
     Private WithEvents Poll As New Timer With {.Interval = 30}
 
     Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal presses() As String = Nothing)
@@ -30,8 +28,6 @@ Friend Class Dialogs
                 f.DialogResult = Answer
             ElseIf f.Modal Then
                 Dim b As Button = FindButton(f)
-                Dim name As ComboBox = f.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown)
-                If FileName IsNot Nothing AndAlso name IsNot Nothing Then name.Text = FileName : FileName = Nothing
                 ' Pressed after this tick returns, so a dialog the press opens is answered too.
                 If b IsNot Nothing Then f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
             End If

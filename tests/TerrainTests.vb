@@ -76,8 +76,7 @@ Public Class TerrainTests
             s.btnDeletePara.PerformClick()
         End Using
         Assert.That(Cells(s), [Is].Not.EqualTo(before))
-        Using reading As New Dialogs(DialogResult.Yes, {"読込ファイルの選択"})
-            reading.FileName = IO.Path.Combine(mInitial.m_SlopeShapeFolderPath, mInitial.m_SlopeShapeFileName)
+        Using New Dialogs(DialogResult.Yes, {"読込ファイルの選択"})
             s.形状データ読込.PerformClick()
         End Using
         Assert.That(Cells(s), [Is].EqualTo(before))
