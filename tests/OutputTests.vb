@@ -3,10 +3,12 @@
 Public Class OutputTests
 
     Private Shared Printed As Integer, PageBox As String
+    ''' <summary>A time step of 0.1 s keeps the run's 80 trajectories short.</summary>
+    Private Shared ReadOnly Coarse As KeyValuePair(Of Integer, String) = Project.Line(376, "0.1")
 
     ''' <summary>
     ''' 印刷プレビュー from the main window, in a new window. Once its pages are made (its page box
-    ''' shows "1/n"), 最後へ is pressed, the view is drawn and the window closed.
+    ''' shows "1/n"), 最後へ is pressed, the view is drawn and the window closed. Error boxes are answered.
     ''' </summary>
     Private Shared Function PreviewLastPage() As Bitmap
         Assert.That(New Printing.PrinterSettings().IsValid, [Is].True, "the preview needs a printer: CUPS and its PDF printer (README)")
@@ -14,7 +16,7 @@ Public Class OutputTests
         Dim p As frmPreview = Evlatia.My.MyProject.Forms.frmPreview, view As Bitmap = Nothing
         Printed = 0
         AddHandler p.PrintDocument1.PrintPage, Sub() Printed += 1
-        Using look As New Timer With {.Interval = 50}
+        Using boxes As New Dialogs(), look As New Timer With {.Interval = 50}
             AddHandler look.Tick, Sub()
                                       PageBox = p.txtPageNum.Text
                                       If Not PageBox.StartsWith("1/") Then Return
@@ -26,6 +28,7 @@ Public Class OutputTests
                                   End Sub
             look.Start()
             Evlatia.My.MyProject.Forms.frmMain.mnuPreview.PerformClick()
+            Assert.That(boxes.Texts, [Is].Empty, "no page fails to draw")
         End Using
         Return view
     End Function
@@ -42,7 +45,7 @@ Public Class OutputTests
     <Test>
     Public Sub PreviewMakesEveryPageOfTheReportUpToItsLastDrawing()
         Using New Dialogs()
-            Project.Open()
+            Project.Open(Coarse)
         End Using
         ' Ink: neither white paper, the grey around it, nor red.
         Dim ink As Integer = Count(PreviewLastPage(), Function(c) Math.Min(c.R, Math.Min(c.G, c.B)) < 200 AndAlso c.R < c.G + 60 AndAlso c.ToArgb() <> Color.Gray.ToArgb())
@@ -54,13 +57,13 @@ Public Class OutputTests
     <Test>
     Public Sub TrialReportIsWatermarkedAndGrowsWithTheInspectionLines()
         Using New Dialogs()
-            Project.Open()
+            Project.Open(Coarse)
         End Using
         Dim red As Integer = Count(PreviewLastPage(), Function(c) c.R > 200 AndAlso c.G < 80 AndAlso c.B < 80)
         Dim onePoint As Integer = Printed
         Assert.That(red, [Is].GreaterThan(300), "体験版 in red")
         Using New Dialogs()
-            Project.Open(Project.Line(446, "True"), Project.Line(447, "30"), Project.Line(448, "1"))
+            Project.Open(Coarse, Project.Line(446, "True"), Project.Line(447, "30"), Project.Line(448, "1"))
         End Using
         PreviewLastPage()
         Assert.That(Printed, [Is].GreaterThan(onePoint), "a second inspection line adds its pages")
@@ -68,9 +71,8 @@ Public Class OutputTests
 
     <Test>
     Public Sub TrajectoryDxfHoldsTheGroundAtScaleAndALayerPerRock()
-        ' A time step of 0.1 s keeps the 80 trajectories short.
         Using New Dialogs()
-            Project.Open(Project.Line(376, "0.1"))
+            Project.Open(Coarse)
         End Using
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
