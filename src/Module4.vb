@@ -20,6 +20,7 @@ Module Module4
     ''' Per-rock values at the current check point, filled from index 1. DataNum counts them.
     ''' </summary>
     Public sXXck() As Single
+    Public sLa() As Single
     Public SH() As Single
     Public sV() As Single
     Public sD() As Single
@@ -1010,9 +1011,9 @@ Module Module4
                 End If
 
                 If Flya(i, m1) = 1 Then
-                    MotionState(3) = MotionState(3) + 1
-                ElseIf Flya(i, m1) = 2 Then
                     MotionState(2) = MotionState(2) + 1
+                ElseIf Flya(i, m1) = 2 Then
+                    MotionState(3) = MotionState(3) + 1
                 Else
                     MotionState(1) = MotionState(1) + 1
                 End If
@@ -1042,6 +1043,7 @@ Module Module4
                     .Item(5, i - 1).Value = LE.ToString("##0.000")      '動的エネルギー
                     .Item(6, i - 1).Value = LB.ToString("##0.000")
                     sXXck(ii) = YY11
+                    sLa(ii) = La(i)
                     SH(ii) = NLY
                     sD(ii) = h
                     sV(ii) = LV

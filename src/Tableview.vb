@@ -428,7 +428,7 @@ Partial Public Class table
 						' WriteLine separates fields with commas and puts quotes around strings.
 						WriteLine(fn, "NO", .Columns(0).HeaderText, .Columns(1).HeaderText, .Columns(2).HeaderText, .Columns(3).HeaderText, .Columns(4).HeaderText, .Columns(5).HeaderText, .Columns(6).HeaderText, .Columns(7).HeaderText)
 						For i = 1 To DataNum
-							WriteLine(fn, i, sXXck(i).ToString("##0.00"), La(i).ToString("##0.000"), SH(i).ToString("##0.000"), sD(i).ToString("##0.000"), sV(i).ToString("##0.000"), sE(i).ToString("##0.000"), sB(i).ToString("##0.000"))
+							WriteLine(fn, i, sXXck(i).ToString("##0.00"), sLa(i).ToString("##0.000"), SH(i).ToString("##0.000"), sD(i).ToString("##0.000"), sV(i).ToString("##0.000"), sE(i).ToString("##0.000"), sB(i).ToString("##0.000"))
 
 						Next i
 					End With
@@ -439,7 +439,7 @@ Partial Public Class table
 						WriteLine(fn, "NO", .Columns(0).HeaderText, .Columns(1).HeaderText, .Columns(2).HeaderText, .Columns(3).HeaderText, .Columns(4).HeaderText, .Columns(5).HeaderText, .Columns(6).HeaderText, .Columns(7).HeaderText)
 
 						For i = 1 To FNs
-							WriteLine(fn, i, sXXck(FlyNO(i)).ToString("##0.00"), La(FlyNO(i)).ToString("##0.000"), SH(FlyNO(i)).ToString("##0.000"), sD(FlyNO(i)).ToString("##0.000"), sV(FlyNO(i)).ToString("##0.000"), sE(FlyNO(i)).ToString("##0.000"), sB(FlyNO(i)).ToString("##0.000"))
+							WriteLine(fn, i, sXXck(FlyNO(i)).ToString("##0.00"), sLa(FlyNO(i)).ToString("##0.000"), SH(FlyNO(i)).ToString("##0.000"), sD(FlyNO(i)).ToString("##0.000"), sV(FlyNO(i)).ToString("##0.000"), sE(FlyNO(i)).ToString("##0.000"), sB(FlyNO(i)).ToString("##0.000"))
 						Next i
 					End With
 				End If

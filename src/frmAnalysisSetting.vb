@@ -153,7 +153,7 @@ Public Class frmAnalysisSetting
 		Call Module4.跳躍量エネルギー追跡計算()
 		If mDraw.IsFormShown("table") Then
 			Call table.ResetFlagTabReDraw()
-			Call table.テーブル画面表示()
+			Call table.テーブル画面切り替え表示()
 		End If
 		Me.Close()
 	End Sub

@@ -535,7 +535,7 @@ Partial Public Class frmMain
         Select Case e.KeyChar
             ' Backspace must pass, or typed digits could not be deleted.
             Case Chr(8) 'BackSpace
-            Case "0"c To "9"c, "`"c To "i"c
+            Case "0"c To "9"c
             Case Else
                 ' Any other key is swallowed by marking it handled.
                 e.Handled = True
@@ -564,7 +564,7 @@ Partial Public Class frmMain
         Select Case e.KeyChar
             Case Chr(8) 'BackSpace
 
-            Case "0"c To "9"c, "`"c To "i"c
+            Case "0"c To "9"c
 
             ' A point is accepted when the text has none, or when the selection it replaces holds
             ' the existing one. With "0.05" and ".05" selected, "." is accepted.

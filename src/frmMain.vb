@@ -434,6 +434,7 @@ Partial Public Class frmMain
         ' Each ReDim drops the previous contents and creates Ns + 1 elements (0 to Ns). For
         ' example, Ns = 100 gives 101 elements.
         ReDim sXXck(mSimulation.Ns)
+        ReDim sLa(mSimulation.Ns)
         ReDim SH(mSimulation.Ns)
         ReDim sV(mSimulation.Ns)
         ReDim sD(mSimulation.Ns)

@@ -235,6 +235,7 @@ Module mDraw
 
         flg(0) = False : flg(1) = False : flg(2) = False : flg(3) = False
         B0i = 1
+        Xst = 0   ' the rock's start position of a new project
         strDataName = "" : strTitle = "" : strComment = ""
         System.Array.Clear(strXYShape, 0, strXYShape.Length)
         System.Array.Clear(strMu, 0, strMu.Length)

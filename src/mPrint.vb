@@ -67,7 +67,7 @@ Module mPrint
     Public m_PaperWidth As Integer = A4Yoko
     Public m_PaperHeight As Integer = A4Tate
     Public m_PaperLandscape As Boolean
-    Public m_PrinterName As String
+    Public m_PrinterName As String = New System.Drawing.Printing.PrinterSettings().PrinterName
     ''' <summary>
     ''' Row cursor shared by the analysis and summary writers; 基本統計量表示(tempNO) advances it by 14.
     ''' </summary>

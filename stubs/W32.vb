@@ -267,6 +267,7 @@ Public NotInheritable Class W32
     ' is drawn left/centre/right (&H0/&H1/&H2) in lprc, clipped, wrapped at words with DT_WORDBREAK (&H10).
     Friend Shared Function DrawTextEx(ByVal hdc As Integer, ByVal lpchText As String, ByVal cchText As Integer, ByRef lprc As RECTEx, ByVal dwDTFormat As Integer, ByVal lpDTParams As Integer) As Integer
         Dim dc As DC = D(hdc), f As FontObj = CType(Objects(dc.Font), FontObj)
+        If lpchText Is Nothing Then lpchText = ""   ' a missing text draws nothing
         Dim sf As New StringFormat(StringFormat.GenericTypographic)
         sf.FormatFlags = If((dwDTFormat And &H10) = 0, StringFormatFlags.NoWrap, 0)
         sf.Alignment = CType(dwDTFormat And 3, StringAlignment)

@@ -29,7 +29,7 @@ Public Class AnalysisTests
                 If mSimulation.XXa(n, k) <= x And mSimulation.XXa(n, k + 1) > x Then
                     speeds.Add(mSimulation.Va(n, k))
                     Dim f As Integer = mSimulation.Flya(n, k)
-                    states(If(f = 1, 3, If(f = 2, 2, 1))) += 1
+                    states(If(f = 1, 2, If(f = 2, 3, 1))) += 1   ' the table's rows: 飛行, すべり, 回転
                     Exit For
                 End If
             Next
@@ -46,9 +46,10 @@ Public Class AnalysisTests
     Public Sub SavedCsvHoldsTheHeaderAndTheGridRowOfEachCrossingRock()
         Dim t As table
         Using New Dialogs()
-            Project.Open()
+            Project.Open(Project.Line(9, "1.1"))   ' 初期設定 Vmin 1.1: some rocks stop short
             t = ShowTable(1, 0)
         End Using
+        Assert.That(t.FGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(row) CStr(row.Cells(0).Value) = "-"), "a rock stops before the line")
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(folder)
         mInitial.m_DataFileFolderPath = folder
@@ -81,8 +82,8 @@ Public Class AnalysisTests
     End Sub
 
     <Test>
-    Public Sub ResultListsForEachLineTheMaxMeanAndSigmaOfTheTableForm()
-        Dim shown As New List(Of String)
+    Public Sub ResultListsForEachLineTheCountsMaxMeanAndSigmaOfTheTableForm()
+        Dim shown As New List(Of String), counts As New List(Of Integer)
         Using New Dialogs()
             Project.Open(Project.Line(446, "True"), Project.Line(447, "30"), Project.Line(448, "1"))
             For n As Integer = 1 To 2
@@ -91,10 +92,18 @@ Public Class AnalysisTests
                     Dim max As Single = {Module4.D1max, Module4.V1max, Module4.E1max}(tab - 1)
                     shown.AddRange({max, Module4.Ave1(tab), Module4.Sigma1(tab)}.Select(Function(v) v.ToString("##0.000")))
                 Next
+                counts.AddRange(Module4.MotionState.Skip(1))  ' 飛行, すべり, 回転 as the table shows them
             Next
             Main().分析結果一覧.PerformClick()
             Application.DoEvents()
         End Using
+        Dim r As Result = Evlatia.My.MyProject.Forms.Result, listedCounts As New List(Of Integer)
+        Dim em = Function(name As String) CType(GetType(Result).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(r), Integer())
+        For n As Integer = 0 To 1
+            listedCounts.AddRange({em("emFly")(n), em("emSlide")(n), em("emRotate")(n)})
+        Next
+        Assert.That(listedCounts, [Is].EqualTo(counts))
+        Assert.That(counts(1), [Is].Not.EqualTo(counts(2)), "sliding and rolling differ on line 1")
         ' Result's grid: columns 3-5 are h, V, E; rows 0 (max), 7 (mean), 8 (σ) of each line's block of 15.
         Dim grid As DataGridView = Evlatia.My.MyProject.Forms.Result.FGrid, listed As New List(Of String)
         For n As Integer = 1 To 2

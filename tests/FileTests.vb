@@ -30,6 +30,35 @@ Public Class FileTests
     End Sub
 
     <Test>
+    Public Sub NewProjectSavedBeforeTheRockConditionsOpensAgainAtThatStep()
+        Dim f As frmMain = Evlatia.My.MyProject.Forms.frmMain
+        Using New Dialogs(DialogResult.Yes)
+            TerrainTests.TypeSlope(TerrainTests.Xs, TerrainTests.Ys).btnOK.PerformClick()
+        End Using
+        Dim d As frmInitialSetting = Evlatia.My.MyProject.Forms.frmInitialSetting
+        d.Show()
+        d.Text4.Text = "30" : d.Text5.Text = "0.5" : d.Text6.Text = "0.02"
+        d.btnOK.PerformClick()
+        mFileSave.m_EvlatiaFolderPath = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(mFileSave.m_EvlatiaFolderPath)
+        mFileSave.m_EvlatiaFileName = "n.frs"
+        Using boxes As New Dialogs()
+            f.mnuSaveAs.PerformClick()
+            Assert.That(boxes.Texts, [Is].Empty)
+        End Using
+        Dim path As String = IO.Path.Combine(mFileSave.m_EvlatiaFolderPath, "n.frs")
+        Dim whole() As String = IO.File.ReadAllLines(IO.Path.Combine(TestContext.CurrentContext.TestDirectory, "data", "project.frs"))
+        Dim saved() As String = IO.File.ReadAllLines(path)
+        Assert.That(saved.Length, [Is].EqualTo(whole.Length))
+        Assert.That(saved(365), [Is].EqualTo("0"), "the rock's start position of a new project")
+        Project.NewProject()
+        Using New Dialogs()
+            Project.OpenFile(path)
+        End Using
+        Assert.That({f.Pic1G.Visible, f.Pic2G.Visible, f.Pic3R.Visible, mSimulation.flg(3)}, [Is].EqualTo({True, True, True, False}))
+    End Sub
+
+    <Test>
     Public Sub FileOfANewerVersionIsRefused()
         Evlatia.My.MyProject.Forms.frmMain.Show()
         mDraw.strTitle = "keep"

@@ -36,9 +36,25 @@ Public Class InputTests
     End Sub
 
     <Test>
+    Public Sub CountAndStepBoxesTakeDigitsButNoLetters()
+        Dim f As frmMain = Evlatia.My.MyProject.Forms.frmMain
+        f.Show()
+        Dim press = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each box As TextBox In {f.Text1, f.Text2}
+            For Each key As Char In {"a"c, "i"c, "5"c}
+                Dim e As New KeyPressEventArgs(key)
+                press.Invoke(box, {e})
+                Assert.That(e.Handled, [Is].EqualTo(Char.IsLetter(key)), box.Name & " " & key)
+            Next
+        Next
+    End Sub
+
+    <Test>
     Public Sub AnalysisSettingsOkStoresTheSettingsAndTheCriticalValue()
         Using New Dialogs()
             Project.Open()
+            Evlatia.My.MyProject.Forms.frmMain.照査点1分析.PerformClick()
+            Application.DoEvents()
         End Using
         Dim d As frmAnalysisSetting = Evlatia.My.MyProject.Forms.frmAnalysisSetting
         d.Show()
@@ -54,5 +70,8 @@ Public Class InputTests
         Assert.That({mSimulation.Opt67, Module4.histDiv}, [Is].EqualTo({0, 10}))
         Assert.That({mSimulation.OptDA, mSimulation.OptAB}, [Is].EqualTo({False, False}))
         Assert.That(Module4.sngDV, [Is].EqualTo(1.035!), "Anderson-Darling at 1 %")
+        Dim t As table = Evlatia.My.MyProject.Forms.table
+        Assert.That({t.Label7(24).Text, t.Label7(26).Text}, [Is].EqualTo({"99%", "99 %"}), "the open table's confidence labels")
+        Assert.That(t.Command1(0).Enabled, [Is].False, "分布指定 is for 自動 only")
     End Sub
 End Class

@@ -55,6 +55,22 @@ Public Class OutputTests
     End Sub
 
     <Test>
+    Public Sub PreviewOfANewProjectOpensAfterThePrintDialogWasCancelled()
+        Project.NewProject()
+        Dim f As frmMain = Evlatia.My.MyProject.Forms.frmMain
+        Using boxes As New Dialogs(presses:={"Cancel"})
+            f.mnuPrint.PerformClick()
+            Do While f.TimerPrinter.Enabled     ' the print dialog runs from the timer's tick
+                Application.DoEvents()
+            Loop
+            Assert.That(boxes.Texts, [Is].Empty)
+        End Using
+        PreviewLastPage()
+        Assert.That(PageBox, [Is].EqualTo("1/" & Printed))
+        Assert.That(Printed, [Is].GreaterThan(0))
+    End Sub
+
+    <Test>
     Public Sub TrialReportIsWatermarkedAndGrowsWithTheInspectionLines()
         Using New Dialogs()
             Project.Open(Coarse)
