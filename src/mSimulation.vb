@@ -1376,7 +1376,6 @@ Module mSimulation
                 ' did not set reachedEnd also drops the steps taken on the virtual cell.
                 If reachedEnd = False Then
                     If virtualEnd = True Then
-                        'restore the real last cell
                         stepNo = savedStep
                         If Flya(n, stepNo) <> 3 Then
                             Flya(n, stepNo) = 3
@@ -1385,10 +1384,6 @@ Module mSimulation
                         posY = savedY
                         speed = savedSpeed
                         angle = savedAngle
-                        x(NP) = savedLastX
-                        y(NP) = savedLastY
-                        edgeX(NP - 1) = savedEdgeX
-                        edgeY(NP - 1) = savedEdgeY
                         ' From here on useVirtual stays True for the remaining runs. posX is
                         ' rounded to Single before any comparison with edgeX, which now holds the
                         ' Single savedEdgeX value.
@@ -1398,10 +1393,13 @@ Module mSimulation
                     ' failCount counts runs that set reachedEnd, either past the virtual extension
                     ' or against an upward-vertical last cell.
                     failCount += 1
-                    If virtualEnd = True Then
-                        x(NP) = savedLastX : y(NP) = savedLastY
-                        edgeX(NP - 1) = savedEdgeX : edgeY(NP - 1) = savedEdgeY
-                    End If
+                End If
+                If virtualEnd = True Then
+                    'restore the real last cell
+                    x(NP) = savedLastX
+                    y(NP) = savedLastY
+                    edgeX(NP - 1) = savedEdgeX
+                    edgeY(NP - 1) = savedEdgeY
                 End If
                 ' La holds the x of the step before the final point.
                 La(n) = XXa(n, stepNo - 1)

@@ -50,8 +50,7 @@ Public Class AnalysisTests
             t = ShowTable(1, 0)
         End Using
         Assert.That(t.FGrid.Rows.Cast(Of DataGridViewRow)().Any(Function(row) CStr(row.Cells(0).Value) = "-"), "a rock stops before the line")
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
+        Dim folder As String = Project.NewFolder()
         mInitial.m_DataFileFolderPath = folder
         mInitial.m_DataFileName = "line1.csv"
         Using New Dialogs()

@@ -39,8 +39,7 @@ Public Class FileTests
         d.Show()
         d.Text4.Text = "30" : d.Text5.Text = "0.5" : d.Text6.Text = "0.02"
         d.btnOK.PerformClick()
-        mFileSave.m_EvlatiaFolderPath = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(mFileSave.m_EvlatiaFolderPath)
+        mFileSave.m_EvlatiaFolderPath = Project.NewFolder()
         mFileSave.m_EvlatiaFileName = "n.frs"
         Using boxes As New Dialogs()
             f.mnuSaveAs.PerformClick()

@@ -90,8 +90,7 @@ Public Class OutputTests
         Using New Dialogs()
             Project.Open(Coarse)
         End Using
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
+        Dim folder As String = Project.NewFolder()
         mInitial.m_DXFoutputFolderPath = folder
         mInitial.m_DXFoutputFileName = "t.dxf"
         Evlatia.My.MyProject.Forms.frmDXFoutput = Nothing

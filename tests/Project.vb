@@ -10,12 +10,16 @@ Friend Module Project
         For Each c In changes
             lines(c.Key - 1) = c.Value
         Next
-        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
-        IO.Directory.CreateDirectory(folder)
-        Dim path As String = IO.Path.Combine(folder, "t.frs")
+        Dim path As String = IO.Path.Combine(NewFolder(), "t.frs")
         IO.File.WriteAllLines(path, lines)
         OpenFile(path)
         Return path
+    End Function
+
+    ''' <summary>A new, empty folder under the temporary folder.</summary>
+    Public Function NewFolder() As String
+        NewFolder = IO.Path.Combine(IO.Path.GetTempPath(), "evlatia-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(NewFolder)
     End Function
 
     Public Sub OpenFile(ByVal path As String)
