@@ -13,6 +13,7 @@ Friend Class Dialogs
     Private ReadOnly Answer As DialogResult
     Private ReadOnly Presses() As String
     Private WithEvents Poll As New Timer With {.Interval = 30}
+    Private ReadOnly Pressing As New HashSet(Of Form)   ' forms whose press has not returned yet
 
     Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal presses() As String = Nothing)
         Me.Answer = answer
@@ -26,12 +27,24 @@ Friend Class Dialogs
             If f.GetType().Name = "MessageBoxForm" Then
                 Texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = Answer
-            ElseIf f.Modal Then
+            ElseIf f.Modal AndAlso Not Pressing.Contains(f) Then
                 Dim b As Button = FindButton(f)
-                ' Pressed after this tick returns, so a dialog the press opens is answered too.
-                If b IsNot Nothing Then f.BeginInvoke(New MethodInvoker(AddressOf b.PerformClick))
+                ' Pressed after this tick returns, so a dialog the press opens is answered too; not
+                ' pressed again while that press runs (its handler's DoEvents lets later ticks in).
+                If b IsNot Nothing Then
+                    Pressing.Add(f)
+                    f.BeginInvoke(New MethodInvoker(Sub() Press(f, b)))
+                End If
             End If
         Next
+    End Sub
+
+    Private Sub Press(ByVal f As Form, ByVal b As Button)
+        Try
+            b.PerformClick()
+        Finally
+            Pressing.Remove(f)
+        End Try
     End Sub
 
     Private Function FindButton(ByVal c As Control) As Button
