@@ -264,6 +264,7 @@ Public Class Result
         If (DrawRectParts And RECTBOTTOM) = RECTBOTTOM Then
             g.DrawLine(pen, rect.Left, rect.Bottom, rect.Right, rect.Bottom)
         End If
+        pen.Dispose()
     End Sub
 
     Private Sub FGrid_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles FGrid.CellPainting
@@ -275,7 +276,12 @@ Public Class Result
         Dim pen As New Pen(SystemColors.ControlDark, 1)
 
         ' Header cells (index -1) are left to the grid's own painting.
-        If e.ColumnIndex = -1 Or e.RowIndex = -1 Then Exit Sub
+        If e.ColumnIndex = -1 Or e.RowIndex = -1 Then
+            brush.Dispose()
+            brushstr.Dispose()
+            pen.Dispose()
+            Exit Sub
+        End If
 
         If e.ColumnIndex >= 0 And e.RowIndex >= 0 Then
             '↓Grid描画
@@ -327,7 +333,7 @@ Public Class Result
                 ' replaces the region rather than intersecting it, so later drawing on this
                 ' Graphics would otherwise stay confined to the narrowed area.
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -335,6 +341,7 @@ Public Class Result
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 Font1.Dispose()
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -358,7 +365,7 @@ Public Class Result
             r1.Height = r0.Height * 14 - 1
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -366,6 +373,7 @@ Public Class Result
                 Font1.Dispose()
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -389,7 +397,7 @@ Public Class Result
 
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -397,6 +405,7 @@ Public Class Result
                 Font1.Dispose()
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 Dim Font1 As New Font(DGV.DefaultCellStyle.Font.FontFamily, 11, DGV.DefaultCellStyle.Font.Style)
@@ -421,7 +430,7 @@ Public Class Result
             r1.Height = r0.Height * 14 - 1
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 ' When check point 1 is not in use, the block is only filled and bordered and
@@ -469,6 +478,7 @@ Public Class Result
                 End If
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 e.Graphics.Clip = c
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(1)) Then
@@ -514,7 +524,7 @@ Public Class Result
             r1.Height = r0.Height * 14 - 1
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -544,6 +554,7 @@ Public Class Result
                 End If
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -588,7 +599,7 @@ Public Class Result
             r1.Height = r0.Height * 14 - 1
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -619,6 +630,7 @@ Public Class Result
                 End If
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -666,7 +678,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 ' The label is inset 3 px from the left. X is restored before the border is drawn,
@@ -676,6 +688,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -699,7 +712,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -708,6 +721,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTTOP Or RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -730,7 +744,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -738,6 +752,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -760,7 +775,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -768,6 +783,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTTOP Or RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -789,7 +805,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -797,6 +813,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -819,7 +836,7 @@ Public Class Result
             StrF.LineAlignment = StringAlignment.Center
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                                           r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -827,6 +844,7 @@ Public Class Result
                 r1.X = r1.X - 3
                 DrawPartialLine(e.Graphics, r1, RECTTOP Or RECTRIGHT Or RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 r1.X = r1.X + 3
@@ -848,7 +866,7 @@ Public Class Result
             r1.Height = r0.Height * 10
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                          r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(1)) Then
@@ -857,6 +875,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(1)) Then
@@ -878,30 +897,30 @@ Public Class Result
             r1.Height = r0.Height * 3
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                          r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(1)) Then
                     Dim strData As String
-                    ' ＭＳ ゴシック is fixed-pitch, so the Space padding below lines the three counts up
+                    ' ＭＳ ゴシック is fixed-pitch, so the padding below lines the three counts up
                     ' in one column.
                     Dim Font1 As New Font("ＭＳ ゴシック", 9)
                     Dim strBufB, strBuff As String
                     strBufB = emFly(0).ToString
-                    ' Space(4 - length) right-aligns the count in four characters; for example, 37
-                    ' becomes "  37". A count of five or more digits makes the argument negative,
-                    ' and Space raises ArgumentException for a negative length.
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    ' PadLeft(4) right-aligns the count in four characters; for example, 37
+                    ' becomes "  37". A count of five or more digits is shown in full,
+                    ' without padding.
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(0).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(0).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -921,6 +940,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(1)) Then
@@ -929,17 +949,17 @@ Public Class Result
                     Dim strBufB, strBuff As String
 
                     strBufB = emFly(0).ToString
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(0).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(0).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -969,7 +989,7 @@ Public Class Result
             r1.Height = r0.Height * 10
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                            r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -978,6 +998,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -998,7 +1019,7 @@ Public Class Result
             r1.Height = r0.Height * 3
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                            r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -1007,17 +1028,17 @@ Public Class Result
                     Dim strBufB, strBuff As String
 
                     strBufB = emFly(1).ToString
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(1).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(1).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -1035,6 +1056,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(2)) Then
@@ -1043,17 +1065,17 @@ Public Class Result
                     Dim strBufB, strBuff As String
 
                     strBufB = emFly(1).ToString
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(1).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(1).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -1083,7 +1105,7 @@ Public Class Result
             r1.Height = r0.Height * 10
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                            r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -1092,6 +1114,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c 'とりあえず保存した元のクリッピング領域に変更
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -1112,7 +1135,7 @@ Public Class Result
             r1.Height = r0.Height * 3
             If r1.Y < DGV.ColumnHeadersHeight + 1 Then
                 Dim c As Region = e.Graphics.Clip
-                e.Graphics.Clip = New Region(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
+                e.Graphics.SetClip(New Rectangle(r1.X, DGV.ColumnHeadersHeight + 1, _
                            r1.Width, r1.Height - (DGV.ColumnHeadersHeight + 1 - r1.Y)))
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -1121,17 +1144,17 @@ Public Class Result
                     Dim strBufB, strBuff As String
 
                     strBufB = emFly(2).ToString
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(2).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(2).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -1149,6 +1172,7 @@ Public Class Result
                 r1.Height = r1.Height - 1 '「全試行回数」からみて位置調整
                 DrawPartialLine(e.Graphics, r1, RECTBOTTOM)
                 e.Graphics.Clip = c
+                c.Dispose()
             Else
                 e.Graphics.FillRectangle(brush, r1)
                 If FlagtestLine(tLineNO(3)) Then
@@ -1157,17 +1181,17 @@ Public Class Result
                     Dim strBufB, strBuff As String
 
                     strBufB = emFly(2).ToString
-                    strData = "飛　行= " + Space(4 - strBufB.Length) + strBufB + " 回" + vbCrLf
+                    strData = "飛　行= " + strBufB.PadLeft(4) + " 回" + vbCrLf
                     Dim sizef As SizeF = e.Graphics.MeasureString(strData, Font1)
                     Dim sizefMax As SizeF = sizef
                     strBuff = emRotate(2).ToString
-                    strData = strData + "回　転= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "回　転= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
                     End If
                     strBuff = emSlide(2).ToString
-                    strData = strData + "すべり= " + Space(4 - strBuff.Length) + strBuff + " 回" + vbCrLf
+                    strData = strData + "すべり= " + strBuff.PadLeft(4) + " 回" + vbCrLf
                     sizef = e.Graphics.MeasureString(strData, Font1)
                     If sizef.Width > sizefMax.Width Then
                         sizefMax = sizef
@@ -1187,6 +1211,9 @@ Public Class Result
             End If
             e.Handled = True
         End If
+        brush.Dispose()
+        brushstr.Dispose()
+        pen.Dispose()
     End Sub
 
     ''' <summary>
@@ -1486,10 +1513,12 @@ Public Class Result
         Dim BarWidth1 As Integer = CInt((DataWidth - BarWidth * 3) / 4)
         Dim QHeight As Integer = CInt(DataHeight / 2)
 
-        g.DrawRectangle(New Pen(J1Color, 1), X0, r1.Top + r1.Height - Y0 - DataHeight, DataWidth, DataHeight)
-        g.DrawLine(New Pen(J1Color, 1), X0 - 3, r1.Top + r1.Height - Y0 - QHeight, X0 + DataWidth, r1.Top + r1.Height - Y0 - QHeight)
-        g.DrawLine(New Pen(J1Color, 1), X0 - 3, r1.Top + r1.Height - Y0, X0, r1.Top + r1.Height - Y0)
-        g.DrawLine(New Pen(J1Color, 1), X0 - 3, r1.Top + r1.Height - Y0 - DataHeight, X0, r1.Top + r1.Height - Y0 - DataHeight)
+        Dim J1Pen As New Pen(J1Color, 1)
+        g.DrawRectangle(J1Pen, X0, r1.Top + r1.Height - Y0 - DataHeight, DataWidth, DataHeight)
+        g.DrawLine(J1Pen, X0 - 3, r1.Top + r1.Height - Y0 - QHeight, X0 + DataWidth, r1.Top + r1.Height - Y0 - QHeight)
+        g.DrawLine(J1Pen, X0 - 3, r1.Top + r1.Height - Y0, X0, r1.Top + r1.Height - Y0)
+        g.DrawLine(J1Pen, X0 - 3, r1.Top + r1.Height - Y0 - DataHeight, X0, r1.Top + r1.Height - Y0 - DataHeight)
+        J1Pen.Dispose()
         Dim Font1 As New Font("ＭＳ Ｐゴシック", 9)
         Dim str As String
 
@@ -1533,7 +1562,9 @@ Public Class Result
         Dim r As Rectangle = New Rectangle(X0 + BarWidth1, r1.Top + r1.Height - Y0 - joutai, RightSpace, joutai)
         '↓四角形におけるx、y座標はrectangleのx,yと同じ
 
-        g.FillRectangle(New SolidBrush(ToColor(RGB(194, 63, 194))), r)
+        Dim BarBrush As New SolidBrush(ToColor(RGB(194, 63, 194)))
+        g.FillRectangle(BarBrush, r)
+        BarBrush.Dispose()
         str = (MState1 * 100).ToString("##0.0") + "%"
         szf0 = g.MeasureString(str, Font1)
         ' The percentage is centred on its bar, 2 px above the bar's top.
