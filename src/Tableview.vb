@@ -341,6 +341,10 @@ Partial Public Class table
 			DeleteObject(PenHdl)
 
 		Catch
+			If PenHdl <> 0 Then
+				SelectObject(canvasDC, OldPenHdl)
+				DeleteObject(PenHdl)
+			End If
 		End Try
 
 		照査線表示(canvasDC)
@@ -413,8 +417,8 @@ Partial Public Class table
 			m_DataFileFolderPath = GetParentFolderPath(FileName)
 			m_DataFileName = System.IO.Path.GetFileName(FileName)
 
+			Dim fn As Integer
 			Try
-				Dim fn As Integer
 				Dim i As Integer
 				fn = FreeFile()
 				'   ファイルを開く
@@ -446,6 +450,7 @@ Partial Public Class table
 				'   ファイルを閉じる
 				FileClose(fn)
 			Catch ex As Exception
+				If fn <> 0 Then FileClose(fn)
 				MessageBox.Show(ex.Message, "ファイル保存", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 			End Try
 		Else
