@@ -10,7 +10,7 @@ Public Class calculating
         ' ellipse.
         hRegion = CreateRoundRectRgn(0, 0, FormW, FormH, 10, 10)
         ret = SetWindowRgn(Me.Handle.ToInt32, hRegion, True)
-        ret = DeleteObject(hRegion)
+        If ret = 0 Then ret = DeleteObject(hRegion)
 
         With Me
             ' Owner must be set before showing, or this line fails.
