@@ -801,7 +801,7 @@ Partial Class frmMain
         '
         'Text2
         '
-        Me.HelpProvider1.SetHelpKeyword(Me.Text2, "試行回数")
+        Me.HelpProvider1.SetHelpKeyword(Me.Text2, "時間刻み")
         Me.Text2.Location = New System.Drawing.Point(16, 71)
         Me.Text2.Name = "Text2"
         Me.Text2.ShortcutsEnabled = False
@@ -830,7 +830,7 @@ Partial Class frmMain
         '
         'Text1
         '
-        Me.HelpProvider1.SetHelpKeyword(Me.Text1, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Text1, "試行回数")
         Me.Text1.Location = New System.Drawing.Point(16, 31)
         Me.Text1.Name = "Text1"
         Me.Text1.ShortcutsEnabled = False
