@@ -944,7 +944,7 @@ Partial Public Class frmMain
 
                 ' The timeout is the time left until endTime. For example, with st = 500 and 120
                 ' ms already passed, it waits at most 380 ms.
-                If MsgWaitForMultipleObjects(0, 0, 0, CInt(endTime.Subtract(DateTime.Now).TotalMilliseconds), 255) = 0 Then
+                If MsgWaitForMultipleObjects(0, 0, 0, Math.Max(0, CInt(endTime.Subtract(DateTime.Now).TotalMilliseconds)), 255) = 0 Then
                     System.Windows.Forms.Application.DoEvents()
                 End If
 
