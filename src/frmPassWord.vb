@@ -98,6 +98,7 @@ Public Class frmPassWord
 		Dim proc As System.Diagnostics.Process = New System.Diagnostics.Process()
 		proc.StartInfo.FileName = "http://www.lanraren.example/"
 		proc.Start()
+		proc.Dispose()
 
 	End Sub
 End Class
