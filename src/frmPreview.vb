@@ -33,19 +33,20 @@ Public Class frmPreview
 
     Private Sub frmPreview_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         frmPreviewWindowState = Me.WindowState
-        frmPreviewLeft = Me.Left
-        frmPreviewTop = Me.Top
+        Dim bounds As Rectangle = If(Me.WindowState = FormWindowState.Minimized, Me.RestoreBounds, Me.Bounds)
+        frmPreviewLeft = bounds.Left
+        frmPreviewTop = bounds.Top
         ' Size is stored only for a non-maximized window and is clamped to the minimum, so a
         ' shrunken window reopens usable.
         If frmPreviewWindowState <> FormWindowState.Maximized Then
-            If Me.Width >= MinWidth Then
-                frmPreviewWidth = Me.Width
+            If bounds.Width >= MinWidth Then
+                frmPreviewWidth = bounds.Width
             Else
                 frmPreviewWidth = MinWidth
             End If
 
-            If Me.Height >= MinHeight Then
-                frmPreviewHeight = Me.Height
+            If bounds.Height >= MinHeight Then
+                frmPreviewHeight = bounds.Height
             Else
                 frmPreviewHeight = MinHeight
             End If
@@ -169,7 +170,7 @@ Public Class frmPreview
                 If ZoomRate > 5 Then ZoomRate = 5
                 ' Val reads the leading number, so "150%" gives 150 and text with no number gives
                 ' 0, which is clamped to 10%. Example: 750 becomes "500%" with ZoomRate 5.
-                intEnteredValue = Val(CType(sender, ToolStripComboBox).Text)
+                intEnteredValue = CInt(Math.Max(10, Math.Min(500, Val(CType(sender, ToolStripComboBox).Text))))
                 If intEnteredValue < 10 Then
                     intEnteredValue = 10
                 ElseIf intEnteredValue > 500 Then
@@ -445,7 +446,7 @@ Public Class frmPreview
             Case Chr(13)
                 ' Val stops at the slash, so "3/12" entered back reads as 3. Out-of-range numbers
                 ' leave the page unchanged.
-                intEnteredValue = Val(txtPageNum.Text)
+                intEnteredValue = CInt(Math.Max(Integer.MinValue, Math.Min(Integer.MaxValue, Val(txtPageNum.Text))))
                 If intEnteredValue >= 1 And intEnteredValue <= m_TotalPageNum Then
                     StartPage = intEnteredValue - 1
                     txtPageNum.Text = (StartPage + 1).ToString + "/" + m_TotalPageNum.ToString
