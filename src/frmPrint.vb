@@ -121,6 +121,7 @@ Public Class frmPrint
         ' Defaults to Cancel so that closing the window any way other than the print button
         ' reports Cancel. Only cmdPrint_Click sets OK.
         m_ReturnDialog = Windows.Forms.DialogResult.Cancel
+        emPrinterDeviceName = mPublicVar.PrinterDeviceName
     End Sub
     '///////////////////////////////////////////////////////////////////////
     '//機能: フォーマットがページ指定の形を満たしているかチェックする。
@@ -173,8 +174,6 @@ Public Class frmPrint
                 '今回はそのまま
             Case "0" To "9"
 
-            Case "`" To "i"
-                '数字のパッド
             Case "-"
                 '最後のページを表す
 
