@@ -131,27 +131,25 @@ Public Class frmSettingChange
         With EHtable
             ' FlagTH modes follow the Combo1 item order: 0 uses the ground angle SmallHeight, 1 is
             ' vertical (0), 2 is the entered Beta. L is the h1 entry at the point's share of
-            ' X1(NP), plus 2. For example, Xck=25, X1(NP)=50, mp=100 gives t1=50. t1 is clamped to
+            ' X1(NP), plus 2. For example, Xk1=25, X1(NP)=50, mp=100 gives t1=50. t1 is clamped to
             ' the last index of h1.
             Select Case FlagTH(MenuLineNO)
                 Case 0
                     LineTH(MenuLineNO) = SmallHeight
-                    ' Xck(MenuLineNO) still holds the position from before this edit; it is
-                    ' updated further down.
-                    t1 = Int(Xck(MenuLineNO) / X1(NP) * mp)
+                    t1 = Int(Xk1 / X1(NP) * mp)
                     If t1 > GetUbound(h1, 0) Then t1 = GetUbound(h1, 0)
                     L(MenuLineNO) = h1(t1) + 2
                 Case 1
 
                     LineTH(MenuLineNO) = 0
-                    t1 = Int(Xck(MenuLineNO) / X1(NP) * mp)
+                    t1 = Int(Xk1 / X1(NP) * mp)
                     If t1 > GetUbound(h1, 0) Then t1 = GetUbound(h1, 0)
                     L(MenuLineNO) = h1(t1) + 2
                 Case 2
                     LineTH(MenuLineNO) = Beta
 
                     mDraw.Beta = Beta
-                    t1 = Int(Xck(MenuLineNO) / X1(NP) * mp)
+                    t1 = Int(Xk1 / X1(NP) * mp)
                     If t1 > GetUbound(h1, 0) Then t1 = GetUbound(h1, 0)
                     L(MenuLineNO) = h1(t1) + 2
             End Select
@@ -379,8 +377,6 @@ Public Class frmSettingChange
                 '削除キー
             Case ChrW(Keys.D0) To ChrW(Keys.D9)
                 '数字キーは処理を行う
-            Case ChrW(Keys.NumPad0) To ChrW(Keys.NumPad9)
-                '数字キーは処理を行う
             Case "."c
                 '「.」の処理
                 '「.」が入力されたらテキストボックス上に２個目の「.」が入力されていないかチェック。
@@ -426,8 +422,6 @@ Public Class frmSettingChange
             Case ChrW(Keys.Back)
                 '削除キー
             Case ChrW(Keys.D0) To ChrW(Keys.D9)
-                '数字キーは処理を行う
-            Case ChrW(Keys.NumPad0) To ChrW(Keys.NumPad9)
                 '数字キーは処理を行う
             Case "."c
                 '「.」の処理
