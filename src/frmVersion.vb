@@ -19,9 +19,10 @@ Public Class frmVersion
     End Sub
 
     Private Sub Picture1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Picture1.Click
-        Dim psi As New System.Diagnostics.Process()
-        psi.StartInfo.FileName = "http://www.sample-vendor.example/"
-        psi.Start()
+        Using psi As New System.Diagnostics.Process()
+            psi.StartInfo.FileName = "http://www.sample-vendor.example/"
+            psi.Start()
+        End Using
     End Sub
 
     Private Sub Picture1_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles Picture1.MouseEnter
