@@ -237,7 +237,7 @@ Module mAPIfunction
 	Public Const DT_CALCRECT As Short = &H400s
 	Public Const DT_CENTER As Short = &H1s
 	Public Const DT_EDITCONTROL As Short = &H2000s
-	Public Const DT_END_ELLIPSIS As Short = &H8000s
+	Public Const DT_END_ELLIPSIS As Integer = &H8000
 	Public Const DT_EXPANDTABS As Short = &H40s
 	Public Const DT_EXTERNALLEADING As Short = &H200s
 	Public Const DT_INTERNAL As Short = &H1000s
