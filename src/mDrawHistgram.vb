@@ -309,7 +309,7 @@ Module mDrawHistgram
             scaHist1 = RYmax / 100.0#
             Num = 3 * histnum - 4 + T2
             pf = SetLinePenStyle(DotPenStyle, DotWeight, DarkGreen, tmpHOrg)
-            For i = 1 To T2 + 3
+            For i = 1 To T2 + 2
                 X1 = Corg + stepHist / 2 + stepHist / (T2 + 1) * (i - 1)
                 Y1 = Rorg - CuDist2(i) * scaHist1
                 If i = 1 Then
