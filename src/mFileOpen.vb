@@ -271,6 +271,7 @@ Module mFileOpen
                                 g = Graphics.FromImage(.Image)
                                 rect1 = New Rectangle(0, 0, .Width, .Height)
                                 g.DrawString(str落石1, drawFont, Brushes.White, rect1, drawFormat)
+                                g.Dispose()
                             End With
                             str落石2 = mInitial.fStrCut(strTitle, 22)
                             With My.Forms.frmMain.Pic2
@@ -283,6 +284,9 @@ Module mFileOpen
                                 g = Graphics.FromImage(.Image)
                                 rect2 = New Rectangle(0, 0, .Width, .Height)
                                 g.DrawString(str落石2, drawFont, Brushes.White, rect2, drawFormat)
+                                g.Dispose()
+                                drawFont.Dispose()
+                                drawFormat.Dispose()
                             End With
                             .Pic1R.Visible = False
                             .Pic1G.Visible = True
@@ -389,7 +393,7 @@ Module mFileOpen
                             ' If Xst lies outside every segment, Yst keeps its previous value.
                             For j = 1 To NP - 1
                                 If CSng(Xst) >= X1(j) And CSng(Xst) <= X1(j + 1) Then
-                                    Yst = Y1(j) + (CSng(Xst) - X1(j)) * (Y1(j) - Y1(j + 1)) /
+                                    Yst = Y1(j) + (CSng(Xst) - X1(j)) * (Y1(j + 1) - Y1(j)) /
                                         (X1(j + 1) - X1(j))
                                     Exit For
                                 End If
@@ -706,7 +710,7 @@ Module mFileOpen
 
                     ' When the last two points share an x value, the shape step is cancelled and
                     ' the empty grid is drawn. The user is then shown the notice.
-                    If flg(1) AndAlso x(NP - 1) = x(NP) Then
+                    If flg(1) AndAlso flg(2) AndAlso x(NP - 1) = x(NP) Then
                         Call mDraw.Plot画面初期グリッド描画(mDraw.NewForm.hBitmap, mDraw.NewFormBitmapWidth, mDraw.NewFormBitmapHeight)
                         flg(1) = False
                         My.Forms.frmMain.Pic2R.Visible = True
