@@ -349,16 +349,16 @@ Module mFileSave
             dwRet = MessageBox.Show(m_EvlatiaFilePath & vbNewLine & "に上書き保存します。よろしいですか？", EvlatiaTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Information)
             If dwRet = DialogResult.No Then Exit Sub
             '上書き保存時ファイルを壊されないためにファイルコピーする。処理終了後削除する）
-            Dim strTempFileName As String
+            Dim strTempFileName As String = ""
             ' The backup is taken before Filesave truncates the target file.
-            strTempFileName = MakeTempDataFile(m_EvlatiaFilePath)
+            If IO.File.Exists(m_EvlatiaFilePath) Then strTempFileName = MakeTempDataFile(m_EvlatiaFilePath)
             bRet = Filesave(m_EvlatiaFilePath)
-            If bRet = False Then
+            If bRet = False AndAlso strTempFileName <> "" Then
                 ' Restores the previous contents only when the write failed.
                 FileIO.FileSystem.CopyFile(strTempFileName, m_EvlatiaFilePath, FileIO.UIOption.OnlyErrorDialogs, FileIO.UICancelOption.DoNothing)
             End If
             ' The backup is deleted whether or not the save succeeded.
-            My.Computer.FileSystem.DeleteFile(strTempFileName)
+            If strTempFileName <> "" Then My.Computer.FileSystem.DeleteFile(strTempFileName)
         End If
     End Sub
 
