@@ -1281,7 +1281,8 @@ Module mPrint
 
         If Flag0 Then
             hPen = SetPenStyle(cPenStyle.mm_PS_SOLID, 0.5 * CPrintPointToPixel, RGB(0, 0, 0))
-            io20 = SelectObject(m_pHDC, hPen)
+            Dim hPenOrg As Integer = SelectObject(m_pHDC, hPen)
+            io20 = hPen
             ' Square plot side: 90% of the printable width less 10 pt, in pixels, cut down to a
             ' whole number of Grd cells. Example: 496.1 pt at 600 dpi (8.333 px/pt) → 3645.9 px;
             ' with Grd = 10 that is tmpGrd = 364 px per cell and a side of 3640 px. pitchXY = 20 m
@@ -1456,12 +1457,13 @@ Module mPrint
                 LineTo(m_pHDC, CInt(tmpX1), CInt(tmpY1))
             Next i
             ResetLinePenStyle(hPen, io20)
-            ' Called with the original line number tLineNO(i) for each active position.
+            ' Called with the sorted position i for each active position.
             For i = 1 To 3
                 If FlagtestLine(tLineNO(i)) Then
-                    Call 印刷用照査線表示(tLineNO(i), tmpXorg, tmpYorg, ViewField1, ScaleXY)
+                    Call 印刷用照査線表示(i, tmpXorg, tmpYorg, ViewField1, ScaleXY)
                 End If
             Next
+            ResetLinePenStyle(io20, hPenOrg)
         End If
 
     End Sub
@@ -1522,7 +1524,7 @@ Module mPrint
         'グラフィック文字出力
         stmpMoji = "NO." & tL.ToString
         sTmpZahyoX = "X=" & tXck(tL).ToString("##0.00")
-        sTmpZahyoY = "θ=" & (LineTH(tL) * 180 / 3.1415926532).ToString("##0.00")
+        sTmpZahyoY = "θ=" & (LineTH(tLineNO(tL)) * 180 / 3.1415926532).ToString("##0.00")
 
         '枠サイズ
         uttWidth = CInt(35 * CPrintPointToPixel)
@@ -2458,8 +2460,8 @@ Module mPrint
             hPen = SetLinePenStyle(LineStyle, dblWeight, clrColor, hPenOld)
         Else
             hPen = SetPenStyle(LineStyle, 1, clrColor)
+            hPenOld = SelectObject(m_pHDC, hPen)
         End If
-        hPenOld = SelectObject(m_pHDC, hPen)
 
         '描画位置の設定
         Dim udtPoint As Point
