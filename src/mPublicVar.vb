@@ -63,7 +63,7 @@ Module mPublicVar
   ''' <summary>
   ''' 2147483647 is Integer.MaxValue, the marker for no saved position.
   ''' </summary>
-  Public InvalidValue As Integer = 2147483647
+  Public Const InvalidValue As Integer = 2147483647
 
   Public m_TotalPageNum As Integer
 
