@@ -246,7 +246,7 @@ Public Class rock
 		' with Y1 = 10 and 5, Xst = 4, gives Y0 = 10 - 4*5/10 = 8. Y0 stays 0 if no segment
 		' matches.
 		For i = 1 To mDraw.NP - 1
-			If CSng(mDraw.Xst) >= mDraw.x(i) And CSng(mDraw.Xst) <= mDraw.x(i + 1) Then
+			If CSng(mDraw.Xst) >= mDraw.X1(i) And CSng(mDraw.Xst) <= mDraw.X1(i + 1) Then
 				Y0 = mDraw.Y1(i) - (CSng(mDraw.Xst) - mDraw.X1(i)) * (mDraw.Y1(i) - mDraw.Y1(i + 1)) / (mDraw.X1(i + 1) - mDraw.X1(i))
 				Exit For
 			End If
