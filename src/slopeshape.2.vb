@@ -385,8 +385,8 @@ Partial Public Class slopeshape
                 FlagNewShape = False
                 FlagNewPara = False
                 FlagRow = True
-                If Flagold(1) Then flg(1) = True
-                If Flagold(2) Then flg(2) = True
+                flg(1) = Flagold(1)
+                flg(2) = Flagold(2)
                 With frmMain
                     .Pic2G.Visible = True
                     .Pic2R.Visible = False
