@@ -127,7 +127,7 @@ Partial Public Class slopeshape
                                 ListSelectedIndex(k + 1) = -1
                             End If
                         Next k
-                        For j = 1 To 3                              ' 最終行データクリア
+                        For j = 0 To 3                              ' 最終行データクリア
                             .Item(j, MaxRow - 1).Value = ""
                         Next j
 
@@ -271,7 +271,11 @@ Partial Public Class slopeshape
                 Else
                     record = " 一行削除します。よろしいですか。"
                     m = MessageBox.Show(record, "EvlatiaNet", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation)
-                    If m = System.Windows.Forms.DialogResult.No Then Exit Sub
+                    If m = System.Windows.Forms.DialogResult.No Then
+                        FlagComboClick = True
+                        FlagImageComboClick = True
+                        Exit Sub
+                    End If
                     ' The name in column 0 is kept before the shift so that FGrid rows referring
                     ' to this section by name can be cleared afterwards.
                     sKey = FGrid1.Item(0, sx).Value
@@ -695,7 +699,7 @@ Partial Public Class slopeshape
     Private Sub FGrid_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles FGrid.CellValidating
         Dim s1, s2 As String
         With CType(sender, DataGridView)
-            If .Item(e.ColumnIndex, e.RowIndex).Value Is Nothing Then
+            If e.FormattedValue Is Nothing Then
                 Exit Sub
             End If
         End With
