@@ -311,7 +311,7 @@ Partial Public Class slopeshape
             Next Row
 
             If BeginRow = 0 Then
-                SlopeColor(1) = RGB(192, 192, 192)
+                SlopeColor(0) = RGB(192, 192, 192)
             End If
             ' Each colour from BeginRow+1 to 49 takes the value at BeginRow, so the pasted part
             ' starts in one colour until the category lookup below recolours it.
@@ -345,7 +345,7 @@ Partial Public Class slopeshape
                             strBuff = strBuff.Substring(IndexTAB + 1)
                         Else
                             tmpRecordFlag = True
-                            stats1 = strBuff.Substring(IndexCRLF - 1, 1)
+                            stats1 = If(IndexCRLF > 0, strBuff.Substring(IndexCRLF - 1, 1), "")
                             If stats1 = vbCr Then
                                 strItem = strBuff.Substring(0, IndexCRLF - 1)
                                 If Column <= 3 Then
@@ -374,7 +374,7 @@ Partial Public Class slopeshape
                             strBuff = ""
                         Else
                             tmpRecordFlag = True
-                            stats1 = strBuff.Substring(IndexCRLF - 1, 1)
+                            stats1 = If(IndexCRLF > 0, strBuff.Substring(IndexCRLF - 1, 1), "")
                             If stats1 = vbCr Then
                                 strItem = strBuff.Substring(0, IndexCRLF - 1)
                                 If Column <= 3 Then
@@ -549,8 +549,8 @@ Partial Public Class slopeshape
             ListSelectedIndex(i) = -1
         Next i
 
-        ' Colours 1 to 50 are reset here; entry 0 is left as it is.
-        For i = 1 To 50
+        ' Colours 0 to 50 are reset here.
+        For i = 0 To 50
             SlopeColor(i) = RGB(192, 192, 192)
         Next i
 
@@ -591,7 +591,7 @@ Partial Public Class slopeshape
             ListSelectedIndex(i) = -1
         Next i
 
-        ' Unlike the shape reset, this also greys entry 0.
+        ' Like the shape reset, this also greys entry 0.
         For i = 0 To 50
             SlopeColor(i) = RGB(192, 192, 192)
         Next i
