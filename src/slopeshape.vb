@@ -897,7 +897,7 @@ Partial Public Class slopeshape
                     .Visible = False
                     .Left = FGrid.Left + rectBtn.Right - .Width - 16
                     .Top = FGrid.Top + rectBtn.Top + rectBtn.Height * (i)
-                    .Visible = True
+                    .Visible = (i + TopRowIndex < MaxRow - 1)
                     .Refresh()
                 End If
             End With
@@ -993,7 +993,7 @@ Partial Public Class slopeshape
         TopRowIndex = FGrid.HitTest(FGrid.RowHeadersWidth + 1, FGrid.ColumnHeadersHeight + 1).RowIndex
         ListBox1.Visible = False
         For i As Integer = 0 To GetUbound(Btn1, 0)
-            Btn1(i).Visible = True
+            Btn1(i).Visible = (i + TopRowIndex < MaxRow - 1)
         Next
         FGrid.Invalidate()
     End Sub
