@@ -30,7 +30,9 @@ Partial Module mInitial
     Function ExtFloodFill(ByVal hdc As Integer, ByVal x As Integer, ByVal y As Integer, ByVal crColor As Integer, ByVal wFillType As Integer) As Integer
         Return W32.ExtFloodFill(hdc, x, y, crColor, wFillType)
     End Function
-    Public Declare Function GetSystemMenu Lib "USER32" (ByVal hWnd As Integer, ByVal bRevert As Integer) As Integer
+    Public Function GetSystemMenu(ByVal hWnd As Integer, ByVal bRevert As Integer) As Integer
+        Return W32.GetSystemMenu(hWnd, bRevert)
+    End Function
     Public Function DeleteMenu(ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
         Return W32.DeleteMenu(hMenu, nPosition, wFlags)
     End Function

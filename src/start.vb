@@ -17,7 +17,7 @@ Partial Public Class start
     ''  ===========================================================================
     Private Sub start_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Opacity = 100
-        Dim hMenu As Integer
+        Dim hMenu As Integer = GetSystemMenu(Me.Handle.ToInt32, False)
         Dim Ret As Integer = DeleteMenu(hMenu, -4000, 0)
         Ret = DeleteMenu(hMenu, 5, 1024)
         DrawMenuBar(hMenu)

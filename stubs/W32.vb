@@ -316,9 +316,21 @@ Public NotInheritable Class W32
         Return 1
     End Function
 
-    ' hMenu is 0 at the only callers (start.vb), where these do nothing on Windows either.
+    ' A window's system menu is the window itself. Deleting its close item (SC_CLOSE, by command)
+    ' takes the close box off the window; other items have nothing to remove here.
+    Public Shared Function GetSystemMenu(ByVal hWnd As Integer, ByVal bRevert As Integer) As Integer
+        Return hWnd
+    End Function
+
     Public Shared Function DeleteMenu(ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
-        Return 0
+        Dim f As Form = TryCast(Control.FromHandle(New IntPtr(hMenu)), Form)
+        If f Is Nothing Or wFlags <> MF_BYCOMMAND Or nPosition <> SC_CLOSE Then Return 0
+        ' Mono redraws a shown window's frame only when its border style changes.
+        Dim style As FormBorderStyle = f.FormBorderStyle
+        f.ControlBox = False
+        f.FormBorderStyle = FormBorderStyle.None
+        f.FormBorderStyle = style
+        Return 1
     End Function
 
     Public Shared Function DrawMenuBar(ByVal hWnd As Integer) As Integer
