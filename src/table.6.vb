@@ -497,7 +497,7 @@ Partial Public Class table
             With Me.HScroll2
                 .Value = 0
             End With
-            With Me.VScroll3
+            With Me.VScroll2
                 .Value = 0
             End With
 
