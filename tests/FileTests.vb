@@ -27,6 +27,20 @@ Public Class FileTests
         Assert.That(mDraw.Xck(1), [Is].EqualTo(xck))
         Assert.That(mDraw.NP, [Is].EqualTo(5))
         Assert.That(mSimulation.Flag0, [Is].True, "a complete project is run again after open")
+        IO.File.Delete(copy)
+        Using New Dialogs()
+            f.mnuSave.PerformClick()
+        End Using
+        Assert.That(IO.File.ReadAllLines(copy), Has.Length.EqualTo(484).And.Contains("題名B"), "上書き保存 of a file removed meanwhile")
+    End Sub
+
+    <Test>
+    Public Sub OpenedFrameReachesTheReleaseHeightAboveTheSlope()
+        Using New Dialogs()
+            Project.Open(Project.Line(367, "10"))
+        End Using
+        ' Released 10 m above x = 2 m, where the slope falls from 40 m to 30 m over 20 m: 49 m.
+        Assert.That(mDraw.LargeY, [Is].EqualTo(50))
     End Sub
 
     <Test>
