@@ -44,6 +44,15 @@ Public Class TerrainTests
     End Sub
 
     <Test>
+    Public Sub PastedRowsFillTheShapeGridFromTheCurrentCell()
+        Dim s As slopeshape = TypeSlope(Xs, Ys)
+        Clipboard.SetText("0" & vbTab & "40" & vbTab & "0.3" & vbLf & "20" & vbTab & "30" & vbTab & vbLf & "40" & vbTab & "18")
+        s.FGrid.CurrentCell = s.FGrid.Item(0, 0)
+        s.mnuPaste.PerformClick()
+        Assert.That({s.FGrid.Item(1, 0).Value, s.FGrid.Item(2, 1).Value, s.FGrid.Item(0, 2).Value, s.FGrid.Item(1, 2).Value, s.FGrid.Item(0, 3).Value}, [Is].EqualTo({"40", "", "40", "18", ""}))
+    End Sub
+
+    <Test>
     Public Sub ProfileThatGoesBackwardsIsRefused()
         Dim s As slopeshape = TypeSlope({"0", "20", "15", "60", "80"}, Ys)
         Using boxes As New Dialogs()
