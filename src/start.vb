@@ -18,8 +18,8 @@ Partial Public Class start
     Private Sub start_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Opacity = 100
         Dim hMenu As Integer = GetSystemMenu(Me.Handle.ToInt32, False)
-        Dim Ret As Integer = DeleteMenu(hMenu, -4000, 0)
-        Ret = DeleteMenu(hMenu, 5, 1024)
+        Dim Ret As Integer = DeleteMenu(hMenu, SC_CLOSE, MF_BYCOMMAND)
+        Ret = DeleteMenu(hMenu, 5, MF_BYPOSITION)
         DrawMenuBar(hMenu)
         ' The bar starts empty each time the box loads.
         Me.ProgressBar1.Value = 0
