@@ -61,9 +61,9 @@ Module mPublicVar
   Public m_slopeshapeWindowState As System.Windows.Forms.FormWindowState = System.Windows.Forms.FormWindowState.Normal
 
   ''' <summary>
-  ''' 2147483647 is Integer.MaxValue, the marker for no saved position.
+  ''' The marker for no saved position.
   ''' </summary>
-  Public Const InvalidValue As Integer = 2147483647
+  Public Const InvalidValue As Integer = Integer.MaxValue
 
   Public m_TotalPageNum As Integer
 
