@@ -223,20 +223,20 @@ Public Class EHtable
     ' ************************************************************************
     Private Sub 照査点位置設定(ByVal k As Integer, ByVal Xk1 As Single)
         Dim j, t1 As Integer
-        Dim SmallHeight As Single
+        Dim SlopeAngle As Single
 
         ' As in frmSettingChange: the segment that holds Xk1, a shared node matching the earlier one.
         For j = 1 To NP - 1
             If Xk1 >= x(j) And Xk1 <= x(j + 1) Then
-                SmallHeight = Koubai(j)
+                SlopeAngle = Koubai(j)
                 Exit For
             End If
         Next
         FlagtestLine(k) = True
         Xck(k) = Xk1
-        Yck(k) = H0 - Y1(j) + Math.Tan(SmallHeight) * (Xk1 - X1(j))
+        Yck(k) = H0 - Y1(j) + Math.Tan(SlopeAngle) * (Xk1 - X1(j))
         If FlagTH(k) = 0 Then
-            LineTH(k) = SmallHeight
+            LineTH(k) = SlopeAngle
         ElseIf FlagTH(k) = 1 Then
             LineTH(k) = 0
         End If

@@ -21,7 +21,7 @@ Public Class frmSettingChange
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         Dim j, t1 As Integer
-        Dim Beta, SmallHeight, Xk1 As Single
+        Dim Beta, SlopeAngle, Xk1 As Single
         Dim Yp, YY, XS As Single
         Dim m_Message As String = String.Empty
         Dim m_InputAcceptableFlag As Boolean = True
@@ -120,22 +120,22 @@ Public Class frmSettingChange
 
         ' Finds the segment j that holds Xk1. A point on a shared node matches the earlier
         ' segment. j is reused in the Yp formula, so this loop must stay before it. If no segment
-        ' matches, SmallHeight stays 0.
+        ' matches, SlopeAngle stays 0.
         For j = 1 To NP - 1
             If Xk1 >= x(j) And Xk1 <= x(j + 1) Then
-                SmallHeight = Koubai(j)
+                SlopeAngle = Koubai(j)
                 Exit For
             End If
         Next
 
         With EHtable
-            ' FlagTH modes follow the Combo1 item order: 0 uses the ground angle SmallHeight, 1 is
+            ' FlagTH modes follow the Combo1 item order: 0 uses the ground angle SlopeAngle, 1 is
             ' vertical (0), 2 is the entered Beta. L is the h1 entry at the point's share of
             ' X1(NP), plus 2. For example, Xk1=25, X1(NP)=50, mp=100 gives t1=50. t1 is clamped to
             ' the last index of h1.
             Select Case FlagTH(MenuLineNO)
                 Case 0
-                    LineTH(MenuLineNO) = SmallHeight
+                    LineTH(MenuLineNO) = SlopeAngle
                     t1 = Int(Xk1 / X1(NP) * mp)
                     If t1 > GetUbound(h1, 0) Then t1 = GetUbound(h1, 0)
                     L(MenuLineNO) = h1(t1) + 2
@@ -159,7 +159,7 @@ Public Class frmSettingChange
             XS = XX1org + (Xk1 - SmallX) * scaxy
             ' Raises the segment start by tan(angle) times the horizontal distance. For example, a
             ' tangent of 0.5 over 4 m adds 2.
-            Yp = H0 - Y1(j) + Math.Tan(SmallHeight) * (Xk1 - X1(j))
+            Yp = H0 - Y1(j) + Math.Tan(SlopeAngle) * (Xk1 - X1(j))
             YY = YY1org - (H0 - Yp - SmallY) * scaxy
 
             Select Case FlagTH(1)
