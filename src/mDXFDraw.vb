@@ -120,11 +120,11 @@ Module mDXFDraw
                 .RestoreDirectory = True
             End With
             Dim RET As DialogResult
-            Dim FileNanme As String
+            Dim FileName As String
 
             RET = saveFileDialog1.ShowDialog()
             If RET = Windows.Forms.DialogResult.OK Then
-                FileNanme = saveFileDialog1.FileName
+                FileName = saveFileDialog1.FileName
             Else
                 saveFileDialog1.Dispose()
                 Return
@@ -133,16 +133,16 @@ Module mDXFDraw
             Application.DoEvents()              ' ワークシート印刷を止めないため
             saveFileDialog1.Dispose()
 
-            Dim MyExt As String = Path.GetExtension(FileNanme).ToLower
+            Dim MyExt As String = Path.GetExtension(FileName).ToLower
             ' Only a .dxf name is written, and only then are the remembered folder and file name
             ' updated for the next save.
             If MyExt = ".dxf" Then
 
-                m_DXFoutputFolderPath = GetParentFolderPath(FileNanme)
-                m_DXFoutputFileName = Path.GetFileName(FileNanme)
+                m_DXFoutputFolderPath = GetParentFolderPath(FileName)
+                m_DXFoutputFileName = Path.GetFileName(FileName)
 
                 fd = FreeFile()
-                FileOpen(fd, FileNanme, OpenMode.Output)
+                FileOpen(fd, FileName, OpenMode.Output)
                 ' The order HEAD, DXFoutput, ENDING must stay as it is. HEAD leaves the ENTITIES
                 ' section open for the entity writers, and ENDING closes it and writes EOF.
                 HEAD()
