@@ -170,7 +170,7 @@ Public Class frmPreview
                 If ZoomRate > 5 Then ZoomRate = 5
                 ' Val reads the leading number, so "150%" gives 150 and text with no number gives
                 ' 0, which is clamped to 10%. Example: 750 becomes "500%" with ZoomRate 5.
-                intEnteredValue = CInt(Math.Max(10, Math.Min(500, Val(CType(sender, ToolStripComboBox).Text))))
+                intEnteredValue = CInt(Math.Max(Integer.MinValue, Math.Min(Integer.MaxValue, Val(CType(sender, ToolStripComboBox).Text))))
                 If intEnteredValue < 10 Then
                     intEnteredValue = 10
                 ElseIf intEnteredValue > 500 Then
