@@ -2952,7 +2952,7 @@ Module Module4
 
             End If
 
-        ElseIf OptANL = 2 Or Opt7(3, tempNO) = 1 Then 'オプション"正規分布採用"を選択した時
+        ElseIf OptANL = 2 Then 'オプション"正規分布採用"を選択した時
 
             MyDataA(5, 3, tempNO) = "正規分布"
             MyDataB(8, 3, tempNO) = "正規分布"

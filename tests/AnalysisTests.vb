@@ -81,6 +81,36 @@ Public Class AnalysisTests
     End Sub
 
     <Test>
+    Public Sub LognormalAnalysisHoldsForTheEnergyColumnSetToNormal()
+        mSimulation.OptANL = 3 : mSimulation.Opt7(3, 1) = 1 : mSimulation.Opt89 = True
+        Module4.DataNum = 20
+        ReDim Module4.sE(20)
+        For i As Integer = 1 To 20
+            Module4.sE(i) = i
+        Next
+        Module4.エネルギーデータ統計処理(1)
+        Assert.That(Module4.MyDataB(8, 3, 1), [Is].EqualTo("対数正規分布"))
+    End Sub
+
+    <Test>
+    Public Sub HistogramCountsAMaximumOnTheLastBinEdgeInTheLastBin()
+        Dim t As table
+        Using New Dialogs()
+            Project.Open()
+            t = ShowTable(1, 1)
+        End Using
+        ' 20 heights 0..8 m in 8 bins: 分割数設定 picks bins of 1 m from 0, so 8 m lies on the last edge.
+        mSimulation.Opt89 = True : mSimulation.Opt67 = 0 : Module4.histDiv = 8
+        Module4.DataNum = 20
+        ReDim Module4.sD(20)
+        For i As Integer = 1 To 20
+            Module4.sD(i) = (i - 1) Mod 9
+        Next
+        mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 1)
+        Assert.That(Module4.hist.Skip(1), [Is].EqualTo({15, 15, 10, 10, 10, 10, 10, 20}).Within(0.001))   ' percent; 7 and 8 m share bin 8
+    End Sub
+
+    <Test>
     Public Sub ResultListsForEachLineTheCountsMaxMeanAndSigmaOfTheTableForm()
         Dim shown As New List(Of String), counts As New List(Of Integer)
         Using New Dialogs()
