@@ -1644,8 +1644,9 @@ Module mDraw
                 rowDDD = (sD(i) - histMin) / stepD
                 ' Bins are 1-based: bin k holds values from histMin + (k − 1)·stepD up to just
                 ' below histMin + k·stepD. Example: histMin 1.0, stepD 0.5 and a value of 2.3 give
-                ' Int(2.6) + 1, which is bin 3.
-                D1 = CInt(Int(rowDDD) + 1)
+                ' Int(2.6) + 1, which is bin 3. The last bin also holds its upper edge, where
+                ' 分割数設定 puts the maximum when the span is an exact multiple of the width.
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
@@ -1663,7 +1664,7 @@ Module mDraw
         Else
             For i = 1 To FNs
                 rowDDD = (sFD(i) - histMin) / stepD
-                D1 = CInt(Int(rowDDD) + 1)
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
@@ -1809,7 +1810,7 @@ Module mDraw
         If Opt89 Then
             For i = 1 To DataNum
                 rowDDD = (sV(i) - histMin) / stepV
-                D1 = CInt(Int(rowDDD) + 1)
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
@@ -1826,7 +1827,7 @@ Module mDraw
         Else
             For i = 1 To FNs
                 rowDDD = (sFV(i) - histMin) / stepV
-                D1 = CInt(Int(rowDDD) + 1)
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
@@ -1962,7 +1963,7 @@ Module mDraw
         If Opt89 Then
             For i = 1 To DataNum
                 rowDDD = (sE(i) - histMin) / stepE
-                D1 = CInt(Int(rowDDD) + 1)
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
@@ -1980,7 +1981,7 @@ Module mDraw
         Else
             For i = 1 To FNs
                 rowDDD = (sFE(i) - histMin) / stepE
-                D1 = CInt(Int(rowDDD) + 1)
+                D1 = Math.Min(CInt(Int(rowDDD) + 1), histnum)
                 hist(D1) = hist(D1) + 1
             Next
             For i = 1 To histnum
