@@ -381,12 +381,11 @@ Module mSimulation
                 px = Xorg + (x00 - SmallX) * ScaleXY
                 py = Yorg - (H0 - y00 - SmallY) * ScaleXY
                 MoveToEx(memDC, px, py, prevPoint)
-                ' A start with no fall height begins on the ground, and only this path sets
-                ' gyrRadius (a solid sphere, k² = 0.4·r²). Otherwise the run starts in flight with
-                ' VH0 and VV0.
+                ' gyrRadius is that of a solid sphere (k² = 0.4·r²). A start with no fall height
+                ' begins on the ground. Otherwise the run starts in flight with VH0 and VV0.
+                theta = Koubai(cell)
+                gyrRadius = System.Math.Sqrt(0.4) * r
                 If fallH = 0 Then
-                    theta = Koubai(cell)
-                    gyrRadius = System.Math.Sqrt(0.4) * r
                     If System.Math.Tan(theta) > muStart Then
                         mode = 1
                         Flya(n, 0) = 1

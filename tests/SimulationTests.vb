@@ -37,6 +37,40 @@ Public Class SimulationTests
     End Sub
 
     <Test>
+    Public Sub RocksReleasedAboveTheSlopeRollWithTheAccelerationOfASolidSphere()
+        Using New Dialogs()
+            Project.Open()
+        End Using
+        Run("20")
+        ' A rolling step inside a segment: v = a/c + (v0 - a/c)·e^(-c·PT), a = g·sinθ/1.4, c = cl.
+        Dim checkedSteps As Integer
+        For n As Integer = 1 To 20
+            For k As Integer = 1 To mSimulation.IndexNum(n) - 1
+                Dim cell As Integer = Enumerable.Range(1, mDraw.NP - 1).LastOrDefault(Function(c) mDraw.x(c) <= mSimulation.XXa(n, k - 1) - 1)
+                If {k - 1, k, k + 1}.All(Function(s) mSimulation.Flya(n, s) = 2) AndAlso cell > 0 AndAlso mSimulation.XXa(n, k + 1) < mDraw.x(cell + 1) - 1 Then
+                    Dim a As Double = 9.8 * Math.Sin(mDraw.Koubai(cell)) / 1.4, c As Double = mDraw.cl(cell)
+                    Assert.That(mSimulation.Va(n, k), [Is].EqualTo(a / c + (mSimulation.Va(n, k - 1) - a / c) * Math.Exp(-c * mDraw.PT)).Within(0.002), "rock " & n & ", step " & k)
+                    checkedSteps += 1
+                End If
+            Next
+        Next
+        Assert.That(checkedSteps, [Is].GreaterThan(0))
+    End Sub
+
+    <Test>
+    Public Sub StartDampingFollowsTheSlopeOfTheReleaseCell()
+        Using New Dialogs()
+            ' Opt12: damping from friction 0.3, AA1 0.5 and BB2 0.2 on every segment.
+            Project.Open(Project.Line(114, "True"), Project.Line(115, "0.3"), Project.Line(262, "0.5"), Project.Line(263, "0.2"))
+        End Using
+        Run("20")
+        ' Released over the first segment, whose slope is 10 m in 20 m.
+        For n As Integer = 1 To 20
+            Assert.That(mSimulation.Cka(n, 0), [Is].EqualTo(0.5 * Math.Sqrt(1 - 0.3 / 0.5) + 0.2).Within(0.0001), "rock " & n)
+        Next
+    End Sub
+
+    <Test>
     Public Sub SavedPatternRepeatsItsTrajectories()
         Using New Dialogs()
             Project.Open()
