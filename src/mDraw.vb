@@ -1626,13 +1626,13 @@ Module mDraw
 
         '解析手法は自動の時、正規対数正規自動判定から分布グラフ画面の選択内容を要因第１行目のデータに当てる
         If OptANL = 1 And Opt7(1, tempNO) = 0 Then
-            If Opt3(TableNO) = 1 Then
+            If Opt3(tempNO) = 1 Then
                 FlagNormDist(1) = True
                 FlagLogDist(1) = False
-            ElseIf Opt3(TableNO) = 2 Then
+            ElseIf Opt3(tempNO) = 2 Then
                 FlagNormDist(1) = False
                 FlagLogDist(1) = True
-            ElseIf Opt3(TableNO) = 3 Then
+            ElseIf Opt3(tempNO) = 3 Then
                 FlagNormDist(1) = True
                 FlagLogDist(1) = True
             End If
@@ -1795,13 +1795,13 @@ Module mDraw
         Next s
 
         If OptANL = 1 And Opt7(2, tempNO) = 0 Then
-            If Opt4(TableNO) = 1 Then
+            If Opt4(tempNO) = 1 Then
                 FlagNormDist(2) = True
                 FlagLogDist(2) = False
-            ElseIf Opt4(TableNO) = 2 Then
+            ElseIf Opt4(tempNO) = 2 Then
                 FlagNormDist(2) = False
                 FlagLogDist(2) = True
-            ElseIf Opt4(TableNO) = 3 Then
+            ElseIf Opt4(tempNO) = 3 Then
                 FlagNormDist(2) = True
                 FlagLogDist(2) = True
             End If
@@ -1949,13 +1949,13 @@ Module mDraw
             hist(s) = 0
         Next s
         If OptANL = 1 And Opt7(3, tempNO) = 0 Then
-            If Opt5(TableNO) = 1 Then
+            If Opt5(tempNO) = 1 Then
                 FlagNormDist(3) = True
                 FlagLogDist(3) = False
-            ElseIf Opt5(TableNO) = 2 Then
+            ElseIf Opt5(tempNO) = 2 Then
                 FlagNormDist(3) = False
                 FlagLogDist(3) = True
-            ElseIf Opt5(TableNO) = 3 Then
+            ElseIf Opt5(tempNO) = 3 Then
                 FlagNormDist(3) = True
                 FlagLogDist(3) = True
             End If
@@ -2707,7 +2707,9 @@ Module mDraw
         Try
             DropI = 0
             ' histN is the index of the first tallest bar among bins 1 to histnum − 2, and a tie
-            ' keeps the earlier bin. The curve is sampled finely up to that bin.
+            ' keeps the earlier bin. The curve is sampled finely up to that bin, and up to bin 1
+            ' when there are only two bins.
+            histN = 1
             For i = 1 To histnum - 2
                 If hist(i) > DropI Then
                     DropI = hist(i)

@@ -93,21 +93,40 @@ Public Class AnalysisTests
     End Sub
 
     <Test>
-    Public Sub HistogramCountsAMaximumOnTheLastBinEdgeInTheLastBin()
+    Public Sub HistogramHoldsTheMaximumOnTheLastBinEdgeAndTwoBinsTakeTheLognormalCurve()
         Dim t As table
         Using New Dialogs()
             Project.Open()
             t = ShowTable(1, 1)
         End Using
-        ' 20 heights 0..8 m in 8 bins: 分割数設定 picks bins of 1 m from 0, so 8 m lies on the last edge.
-        mSimulation.Opt89 = True : mSimulation.Opt67 = 0 : Module4.histDiv = 8
+        ' 20 heights 1..9 m, eleven of them 3 m, in 8 bins: 分割数設定 picks bins of 1 m from 1, so 9 m lies on the last edge.
+        mSimulation.Opt89 = True : mSimulation.Opt67 = 0 : Module4.histDiv = 8 : mSimulation.OptANL = 3
         Module4.DataNum = 20
         ReDim Module4.sD(20)
         For i As Integer = 1 To 20
-            Module4.sD(i) = (i - 1) Mod 9
+            Module4.sD(i) = If(i <= 9, i, If(i < 20, 3, 9))
         Next
-        mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 1)
-        Assert.That(Module4.hist.Skip(1), [Is].EqualTo({15, 15, 10, 10, 10, 10, 10, 20}).Within(0.001))   ' percent; 7 and 8 m share bin 8
+        Module4.跳躍量データ統計処理(1, 1)   ' the lognormal fit
+        Dim draw As Action = Sub() mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 1)
+        draw()
+        Assert.That(Module4.hist.Skip(1), [Is].EqualTo({5, 5, 55, 5, 5, 5, 5, 15}).Within(0.001))   ' percent; 8 and 9 m share bin 8
+        ' Two bins after a histogram whose tallest bar was bin 3: the curve is sampled finely over bin 1.
+        Module4.histDiv = 2
+        draw()
+        Assert.That(Module4.Dist2.Length, [Is].EqualTo(23))
+    End Sub
+
+    <Test>
+    Public Sub HistogramOfAPointTakesThatPointsCurveChoiceWhileAnotherTableIsShown()
+        Dim t As table
+        Using New Dialogs()
+            Project.Open()
+            t = ShowTable(1, 1)
+        End Using
+        ' As the report draws point 2 while table 1 is shown: point 1 shows the normal curve, point 2 the lognormal.
+        mSimulation.OptANL = 1 : mSimulation.Opt7(1, 2) = 0 : mSimulation.Opt3(1) = 1 : mSimulation.Opt3(2) = 2
+        mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 2)
+        Assert.That({Module4.FlagNormDist(1), Module4.FlagLogDist(1)}, [Is].EqualTo({False, True}))
     End Sub
 
     <Test>
