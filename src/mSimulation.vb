@@ -742,7 +742,7 @@ Module mSimulation
                                             End If
                                             Exit While
                                         End If
-                                        thetaNext = Koubai(cell)
+                                        thetaNext = Koubai(cell + 1)
                                         leap = 0
                                         leap = LeapCountCalculation(thetaNext, cell)
                                         cell = cell + leap + 1

@@ -58,6 +58,24 @@ Public Class SimulationTests
     End Sub
 
     <Test>
+    Public Sub RocksFlyingOffAWallStayAboveTheBenchBelowIt()
+        Using New Dialogs()
+            ' Slope 0,40 → 20,30, a 10 m wall, a bench to 30,19, a 10 m wall, then 80,0; five segments, all of set 1.
+            Project.Open(Project.Line(16, "20"), Project.Line(17, "30"), Project.Line(18, "30"), Project.Line(19, "80"),
+                         Project.Line(66, "20"), Project.Line(67, "19"), Project.Line(68, "9"), Project.Line(69, "0"), Project.Line(217, "1"))
+        End Using
+        Run("20")
+        Dim benchTop As Func(Of Single, Single) = Function(x) mDraw.y(3) + (mDraw.y(4) - mDraw.y(3)) * (x - mDraw.x(3)) / (mDraw.x(4) - mDraw.x(3))
+        Dim below As Integer
+        For n As Integer = 1 To 20
+            For k As Integer = 0 To mSimulation.IndexNum(n)
+                If mSimulation.XXa(n, k) > mDraw.x(3) + mDraw.r And mSimulation.XXa(n, k) < mDraw.x(4) - mDraw.r And mSimulation.YYa(n, k) > benchTop(mSimulation.XXa(n, k)) Then below += 1
+            Next
+        Next
+        Assert.That(below, [Is].EqualTo(0), "trajectory points under the bench")
+    End Sub
+
+    <Test>
     Public Sub StartDampingFollowsTheSlopeOfTheReleaseCell()
         Using New Dialogs()
             ' Opt12: damping from friction 0.3, AA1 0.5 and BB2 0.2 on every segment.
