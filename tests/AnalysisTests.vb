@@ -16,6 +16,11 @@ Public Class AnalysisTests
         Return t
     End Function
 
+    ''' <summary>Draws point n's jump-height histogram on table t's picture, as the table form does.</summary>
+    Private Shared Sub DrawHeightHistogram(ByVal t As table, ByVal n As Integer)
+        mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, n)
+    End Sub
+
     <Test>
     Public Sub TableCountsAndSpeedStatisticsAreThoseOfTheRocksCrossingTheLine()
         Using New Dialogs()
@@ -107,12 +112,11 @@ Public Class AnalysisTests
             Module4.sD(i) = If(i <= 9, i, If(i < 20, 3, 9))
         Next
         Module4.跳躍量データ統計処理(1, 1)   ' the lognormal fit
-        Dim draw As Action = Sub() mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 1)
-        draw()
+        DrawHeightHistogram(t, 1)
         Assert.That(Module4.hist.Skip(1), [Is].EqualTo({5, 5, 55, 5, 5, 5, 5, 15}).Within(0.001))   ' percent; 8 and 9 m share bin 8
         ' Two bins after a histogram whose tallest bar was bin 3: the curve is sampled finely over bin 1.
         Module4.histDiv = 2
-        draw()
+        DrawHeightHistogram(t, 1)
         Assert.That(Module4.Dist2.Length, [Is].EqualTo(23))
     End Sub
 
@@ -125,7 +129,7 @@ Public Class AnalysisTests
         End Using
         ' As the report draws point 2 while table 1 is shown: point 1 shows the normal curve, point 2 the lognormal.
         mSimulation.OptANL = 1 : mSimulation.Opt7(1, 2) = 0 : mSimulation.Opt3(1) = 1 : mSimulation.Opt3(2) = 2
-        mDraw.跳躍量ヒストグラム(t.CreateBitmap(t.Pic1.Width, t.Pic1.Height, 0), t.Pic1, 2)
+        DrawHeightHistogram(t, 2)
         Assert.That({Module4.FlagNormDist(1), Module4.FlagLogDist(1)}, [Is].EqualTo({False, True}))
     End Sub
 
